@@ -4,6 +4,16 @@ Partial Public Class glowna
     Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
     Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
     Private sciezka_do_pliku As String
+    Private yPosition As Single = 0
+    Private strona As Short = 1
+    Private co_drukowac As String = ""
+    Public FirstPoint = 0
+
+    Public Sub New()
+        ' PDFsharp finds its fonts through this resolver; it is set before the first XFont.
+        If PdfSharp.Fonts.GlobalFontSettings.FontResolver Is Nothing Then PdfSharp.Fonts.GlobalFontSettings.FontResolver = New czcionki_arial
+        InitializeComponent()
+    End Sub
 
     Public Function tylko_cyfry(ByVal ccc)
         Dim zn As String = ""
@@ -19,7 +29,17 @@ Partial Public Class glowna
         Return wyn
     End Function
 
-    Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Function nalezy(ByVal ccc, ByVal ccc2)
+        Dim d As Integer
+
+        For d = 1 To Len(ccc2) - Len(ccc) + 1
+            If ccc = Mid(ccc2, d, Len(ccc)) Then Return True
+        Next
+
+        Return False
+    End Function
+
+    Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim res As DialogResult
         res = OpenFileDialog1.ShowDialog
         ' On Cancel, the remembered path and the text box keep their previous values.
@@ -32,6 +52,11 @@ Partial Public Class glowna
                 Me.Text = "Error"
             End Try
         End If
+    End Sub
+
+    Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
+        co_drukowac = "vat7"
+        druk_vat7(sender, Nothing)
     End Sub
 
 End Class

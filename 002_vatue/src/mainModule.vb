@@ -247,6 +247,7 @@ Partial Module mainModule
     Public FirstPoint2 = 0
     Private yPosition As Single = 0
     Private lp As Short = 0
+    Private ilosc_rekordow As Integer = 0
     Private strona As Short = 1
     Private f As Short = 0
     Private rd As String
