@@ -23,7 +23,7 @@ Public Class VatueTesty
             File.Delete(Path.Combine(folder, plik & ".dbf"))
             File.Delete(Path.Combine(folder, plik & ".cpg"))
         Next
-        For Each plik In {"firma.dbf", "vatue.ppp", "vatue.txt", "vatue.pri"}
+        For Each plik In {"vatue.ppp", "vatue.txt"}
             File.Delete(plik)
         Next
     End Sub
@@ -80,8 +80,9 @@ Public Class VatueTesty
         Assert.True(Ciemne(strony(0), 640, 570, 118, 20) > 0, "kwota w polu 20")
         Assert.Equal(0, Ciemne(strony(0), 450, 598, 118, 20))
     End Sub
+
     <Fact>
-    Public Sub Vatue_ppp_zapisuje_drukarki_gdy_jest_firma()
+    Public Sub Vatue_ppp_zapisuje_liste_drukarek()
         File.WriteAllText("vatue.ppp", "")
 
         ' Without firma.dbf in the working folder Main does nothing.
