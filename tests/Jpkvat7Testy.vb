@@ -31,13 +31,13 @@ Public Class Jpkvat7Testy
     <Fact>
     Public Sub Tworzy_dwustronicowy_pdf_obok_xml()
         Dim tekst = Pdf("dekl", "<NIP>123-456-78-90</NIP>", "<KodUrzedu>1228</KodUrzedu>", "<Rok>2026</Rok>", "<Miesiac>3</Miesiac>",
-                        "<PelnaNazwa>Firma Testowa</PelnaNazwa>", "<P_20>230.00</P_20>", "<P_20>20.40</P_20>", "<P_21>1000.00</P_21>")
+                        "<PelnaNazwa>Spółka Łódź</PelnaNazwa>", "<P_20>230.00</P_20>", "<P_20>20.40</P_20>", "<P_21>1000.00</P_21>")
 
         Dim dokument = PdfSharp.Pdf.IO.PdfReader.Open(Path.Combine(folder, "dekl.pdf"), PdfSharp.Pdf.IO.PdfDocumentOpenMode.InformationOnly)
         Assert.Equal(2, dokument.PageCount)
         Assert.Contains("1 2 3 4 5 6 7 8 9 0", tekst)
         Assert.Contains("Drugi Urząd Skarbowy Kraków", tekst)
-        Assert.Contains("Firma Testowa", tekst)
+        Assert.Contains("Spółka Łódź", tekst)
         ' Amounts of one field add up and print in whole złoty, grouped the Polish way.
         Assert.Matches("\s250\s", tekst)
         Assert.Contains("1 000", tekst)
