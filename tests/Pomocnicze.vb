@@ -36,10 +36,16 @@ Friend Module Pomocnicze
         Return nazwy.Select(Function(n) CType(New DbfCharacterField(n, 60), DbfField)).ToList()
     End Function
 
-    ' Prints with vatue's PrintPage handler as Button2_Click joins it, onto page images.
+    ' Prints with vatue's PrintPage handler as Button2_Click joins it, onto page images; a job that
+    ' never ends is stopped at 20 pages.
     Function Drukuj(ByVal handler As String) As Bitmap()
         Dim doc As New PrintDocument
         AddHandler doc.PrintPage, DirectCast([Delegate].CreateDelegate(GetType(PrintPageEventHandler), ModulVatue.GetMethod(handler, Wszystkie)), PrintPageEventHandler)
+        Dim stron As Integer = 0
+        AddHandler doc.PrintPage, Sub(s, e)
+                                      stron += 1
+                                      If stron = 20 Then e.HasMorePages = False
+                                  End Sub
         Dim podglad As New PreviewPrintController
         doc.PrintController = podglad
         doc.Print()

@@ -20,13 +20,12 @@ Partial Module mainModule
         Dim xcn_start As New OleDbConnection(strFya_start_Provider)
         xcn_start.Open()
 
-        ' firma must hold at least one row. Its first row is read below, and with none, Read
-        ' returns False and GetValue throws.
+        ' The first row of firma is read below. With no row, or a null modb, path_data stays "".
         Dim cmd_start_nr As OleDbCommand = New OleDbCommand("select * from " + "`" + "firma" + "`" + " ;", xcn_start)
         Dim dtr_start_nr As OleDbDataReader = cmd_start_nr.ExecuteReader()
 
-        dtr_start_nr.Read()
-        Dim path_data As String = dtr_start_nr.GetValue(dtr_start_nr.GetOrdinal("modb"))
+        Dim path_data As String = ""
+        If dtr_start_nr.Read() Then path_data = Convert.ToString(dtr_start_nr.GetValue(dtr_start_nr.GetOrdinal("modb")))
         ' ii receives the row counts below. As a Short it holds at most 32767.
         Dim ii As Short = 0
 
@@ -129,7 +128,7 @@ Partial Module mainModule
 
         If File.Exists(Application.StartupPath & "\RAP_UE0.dbf") Then
             If File.Exists(Application.StartupPath & "\RAP_UE0.dbf") Then
-                Dim cmd_vat_ue As OleDbCommand = New OleDbCommand("select count(*) from " & Application.StartupPath & "\RAP_UE0 ;", xcn_start)
+                Dim cmd_vat_ue As OleDbCommand = New OleDbCommand("select count(*) from `" & Application.StartupPath & "\RAP_UE0` ;", xcn_start)
                 ii = cmd_vat_ue.ExecuteScalar()
             End If
 
@@ -137,7 +136,7 @@ Partial Module mainModule
             ' with at least one row and P00 must be empty. Otherwise rp is still Nothing when
             ' its ToString is called below.
             If ii > 0 And P00 = "" Then
-                Dim cmd_vat_ue As OleDbCommand = New OleDbCommand("select * from " & Application.StartupPath & "\RAP_UE0 ;", xcn_start)
+                Dim cmd_vat_ue As OleDbCommand = New OleDbCommand("select * from `" & Application.StartupPath & "\RAP_UE0` ;", xcn_start)
                 dtr_start_nr = cmd_vat_ue.ExecuteReader()
 
                 ' Every row is read, so when RAP_UE0 has several rows, the values of the last
@@ -640,7 +639,7 @@ Partial Module mainModule
                 Next
 
                 If File.Exists(Application.StartupPath & "\" & sciezka_do_pliku & ".dbf") Then
-                    Dim cmd_vat_ue As OleDbCommand = New OleDbCommand("select count(*) from " & Application.StartupPath & "\" & sciezka_do_pliku & " where e_i='E'  ;", xcn_start)
+                    Dim cmd_vat_ue As OleDbCommand = New OleDbCommand("select count(*) from `" & Application.StartupPath & "\" & sciezka_do_pliku & "` where e_i='E'  ;", xcn_start)
                     ii = cmd_vat_ue.ExecuteScalar()
                     If ii > 0 Then
                         If ii > 12 Then
@@ -658,7 +657,7 @@ Partial Module mainModule
                         ' j1. The select has to return the rows in the same order every time,
                         ' or rows would shift between part C, part D, part E and the
                         ' attachments.
-                        Dim cmd_vat_ue1 As OleDbCommand = New OleDbCommand("select * from " & Application.StartupPath & "\" & sciezka_do_pliku & " where e_i='E'  ;", xcn_start)
+                        Dim cmd_vat_ue1 As OleDbCommand = New OleDbCommand("select * from `" & Application.StartupPath & "\" & sciezka_do_pliku & "` where e_i='E'  ;", xcn_start)
                         dtr_start_nr = cmd_vat_ue1.ExecuteReader()
 
 
@@ -786,13 +785,13 @@ Partial Module mainModule
                 Next
 
                 If File.Exists(Application.StartupPath & "\" & sciezka_do_pliku & ".dbf") Then
-                    Dim cmd_vat_ue As OleDbCommand = New OleDbCommand("select count(*) from " & Application.StartupPath & "\" & sciezka_do_pliku & " where e_i='I'  ;", xcn_start)
+                    Dim cmd_vat_ue As OleDbCommand = New OleDbCommand("select count(*) from `" & Application.StartupPath & "\" & sciezka_do_pliku & "` where e_i='I'  ;", xcn_start)
                     ii = cmd_vat_ue.ExecuteScalar()
                     If ii > 0 Then
                         If ii > 12 Then
                             vat_ue_b = Convert.ToString(Math.Ceiling((ii - 12) / 59))
                         End If
-                        Dim cmd_vat_ue1 As OleDbCommand = New OleDbCommand("select * from " & Application.StartupPath & "\" & sciezka_do_pliku & " where e_i='I'  ;", xcn_start)
+                        Dim cmd_vat_ue1 As OleDbCommand = New OleDbCommand("select * from `" & Application.StartupPath & "\" & sciezka_do_pliku & "` where e_i='I'  ;", xcn_start)
                         dtr_start_nr = cmd_vat_ue1.ExecuteReader()
 
 
@@ -924,11 +923,11 @@ Partial Module mainModule
 
 
                     If File.Exists(Application.StartupPath & "\" & sciezka_do_pliku & ".dbf") Then
-                        Dim cmd_vat_ue As OleDbCommand = New OleDbCommand("select count(*) from " & Application.StartupPath & "\" & sciezka_do_pliku & " where e_i='I'  ;", xcn_start)
+                        Dim cmd_vat_ue As OleDbCommand = New OleDbCommand("select count(*) from `" & Application.StartupPath & "\" & sciezka_do_pliku & "` where e_i='I'  ;", xcn_start)
                         ii = cmd_vat_ue.ExecuteScalar()
                         ' Nothing continues on the back unless the 5 front rows were exceeded.
                         If ii > 5 Then
-                            Dim cmd_vat_ue1 As OleDbCommand = New OleDbCommand("select * from " & Application.StartupPath & "\" & sciezka_do_pliku & " where e_i='I'  ;", xcn_start)
+                            Dim cmd_vat_ue1 As OleDbCommand = New OleDbCommand("select * from `" & Application.StartupPath & "\" & sciezka_do_pliku & "` where e_i='I'  ;", xcn_start)
                             dtr_start_nr = cmd_vat_ue1.ExecuteReader()
 
 
@@ -1042,7 +1041,7 @@ Partial Module mainModule
                     Next
 
                     If File.Exists(Application.StartupPath & "\" & sciezka_do_pliku & ".dbf") Then
-                        Dim cmd_vat_ue As OleDbCommand = New OleDbCommand("select count(*) from " & Application.StartupPath & "\" & sciezka_do_pliku & " where e_i='W'  ;", xcn_start)
+                        Dim cmd_vat_ue As OleDbCommand = New OleDbCommand("select count(*) from `" & Application.StartupPath & "\" & sciezka_do_pliku & "` where e_i='W'  ;", xcn_start)
                         ii = cmd_vat_ue.ExecuteScalar()
                         If ii > 0 Then
                             If ii > 12 Then
@@ -1052,7 +1051,7 @@ Partial Module mainModule
                                 ' attachments. Part E itself takes the first 12.
                                 vat_ue_c = Convert.ToString(Math.Ceiling((ii - 12) / 54))
                             End If
-                            Dim cmd_vat_ue1 As OleDbCommand = New OleDbCommand("select * from " & Application.StartupPath & "\" & sciezka_do_pliku & " where e_i='W'  ;", xcn_start)
+                            Dim cmd_vat_ue1 As OleDbCommand = New OleDbCommand("select * from `" & Application.StartupPath & "\" & sciezka_do_pliku & "` where e_i='W'  ;", xcn_start)
                             dtr_start_nr = cmd_vat_ue1.ExecuteReader()
 
 
@@ -1345,11 +1344,11 @@ Partial Module mainModule
                     e.HasMorePages = False
 
 
-                    ' When attachment A is due, co_drukowac is cleared so the next call skips
-                    ' the whole main form. That call then goes straight to the A pages, with
-                    ' strona = 1 selecting the A front.
-                    If vat_ue_a <> "" Then
-                        If Convert.ToInt16(vat_ue_a) > 0 Then
+                    ' When an attachment A, B or C is due, co_drukowac is cleared so the next
+                    ' call skips the whole main form. That call then goes straight to the first
+                    ' attachment due, with strona = 1 selecting its front.
+                    If vat_ue_a & vat_ue_b & vat_ue_c <> "" Then
+                        If Val(vat_ue_a) + Val(vat_ue_b) + Val(vat_ue_c) > 0 Then
 
                             If koniec_wydruku = False Then
                                 e.HasMorePages = False
@@ -1362,7 +1361,7 @@ Partial Module mainModule
                             co_drukowac = ""
                             Exit Sub
                         Else
-                            ' Zero A attachments: koniec_wydruku is set so later front sides
+                            ' No attachments: koniec_wydruku is set so later front sides
                             ' carry on into their backs in the same job.
                             koniec_wydruku = True
                         End If
@@ -1692,11 +1691,11 @@ Partial Module mainModule
                     Next
 
                     If File.Exists(Application.StartupPath & "\" & sciezka_do_pliku & ".dbf") Then
-                        Dim cmd_vat_ue As OleDbCommand = New OleDbCommand("select count(*) from " & Application.StartupPath & "\" & sciezka_do_pliku & " where e_i='E'  ;", xcn_start)
+                        Dim cmd_vat_ue As OleDbCommand = New OleDbCommand("select count(*) from `" & Application.StartupPath & "\" & sciezka_do_pliku & "` where e_i='E'  ;", xcn_start)
                         ii = cmd_vat_ue.ExecuteScalar()
                         If ii > 0 Then
 
-                            Dim cmd_vat_ue1 As OleDbCommand = New OleDbCommand("select * from " & Application.StartupPath & "\" & sciezka_do_pliku & " where e_i='E'  ;", xcn_start)
+                            Dim cmd_vat_ue1 As OleDbCommand = New OleDbCommand("select * from `" & Application.StartupPath & "\" & sciezka_do_pliku & "` where e_i='E'  ;", xcn_start)
                             dtr_start_nr = cmd_vat_ue1.ExecuteReader()
 
 
@@ -1826,10 +1825,10 @@ Partial Module mainModule
                         Next
 
                         If File.Exists(Application.StartupPath & "\" & sciezka_do_pliku & ".dbf") Then
-                            Dim cmd_vat_ue As OleDbCommand = New OleDbCommand("select count(*) from " & Application.StartupPath & "\" & sciezka_do_pliku & " where e_i='E'  ;", xcn_start)
+                            Dim cmd_vat_ue As OleDbCommand = New OleDbCommand("select count(*) from `" & Application.StartupPath & "\" & sciezka_do_pliku & "` where e_i='E'  ;", xcn_start)
                             ii = cmd_vat_ue.ExecuteScalar()
                             If ii > 5 Then
-                                Dim cmd_vat_ue1 As OleDbCommand = New OleDbCommand("select * from " & Application.StartupPath & "\" & sciezka_do_pliku & " where e_i='E'  ;", xcn_start)
+                                Dim cmd_vat_ue1 As OleDbCommand = New OleDbCommand("select * from `" & Application.StartupPath & "\" & sciezka_do_pliku & "` where e_i='E'  ;", xcn_start)
                                 dtr_start_nr = cmd_vat_ue1.ExecuteReader()
 
 
@@ -2287,11 +2286,11 @@ Partial Module mainModule
                     Next
 
                     If File.Exists(Application.StartupPath & "\" & sciezka_do_pliku & ".dbf") Then
-                        Dim cmd_vat_ue As OleDbCommand = New OleDbCommand("select count(*) from " & Application.StartupPath & "\" & sciezka_do_pliku & " where e_i='I'  ;", xcn_start)
+                        Dim cmd_vat_ue As OleDbCommand = New OleDbCommand("select count(*) from `" & Application.StartupPath & "\" & sciezka_do_pliku & "` where e_i='I'  ;", xcn_start)
                         ii = cmd_vat_ue.ExecuteScalar()
                         If ii > 0 Then
 
-                            Dim cmd_vat_ue1 As OleDbCommand = New OleDbCommand("select * from " & Application.StartupPath & "\" & sciezka_do_pliku & " where e_i='I'  ;", xcn_start)
+                            Dim cmd_vat_ue1 As OleDbCommand = New OleDbCommand("select * from `" & Application.StartupPath & "\" & sciezka_do_pliku & "` where e_i='I'  ;", xcn_start)
                             dtr_start_nr = cmd_vat_ue1.ExecuteReader()
 
 
@@ -2402,10 +2401,10 @@ Partial Module mainModule
                         Next
 
                         If File.Exists(Application.StartupPath & "\" & sciezka_do_pliku & ".dbf") Then
-                            Dim cmd_vat_ue As OleDbCommand = New OleDbCommand("select count(*) from " & Application.StartupPath & "\" & sciezka_do_pliku & " where e_i='I'  ;", xcn_start)
+                            Dim cmd_vat_ue As OleDbCommand = New OleDbCommand("select count(*) from `" & Application.StartupPath & "\" & sciezka_do_pliku & "` where e_i='I'  ;", xcn_start)
                             ii = cmd_vat_ue.ExecuteScalar()
                             If ii > 5 Then
-                                Dim cmd_vat_ue1 As OleDbCommand = New OleDbCommand("select * from " & Application.StartupPath & "\" & sciezka_do_pliku & " where e_i='I'  ;", xcn_start)
+                                Dim cmd_vat_ue1 As OleDbCommand = New OleDbCommand("select * from `" & Application.StartupPath & "\" & sciezka_do_pliku & "` where e_i='I'  ;", xcn_start)
                                 dtr_start_nr = cmd_vat_ue1.ExecuteReader()
 
 
@@ -2822,11 +2821,11 @@ Partial Module mainModule
                     Next
 
                     If File.Exists(Application.StartupPath & "\" & sciezka_do_pliku & ".dbf") Then
-                        Dim cmd_vat_ue As OleDbCommand = New OleDbCommand("select count(*) from " & Application.StartupPath & "\" & sciezka_do_pliku & " where e_i='W'  ;", xcn_start)
+                        Dim cmd_vat_ue As OleDbCommand = New OleDbCommand("select count(*) from `" & Application.StartupPath & "\" & sciezka_do_pliku & "` where e_i='W'  ;", xcn_start)
                         ii = cmd_vat_ue.ExecuteScalar()
                         If ii > 0 Then
 
-                            Dim cmd_vat_ue1 As OleDbCommand = New OleDbCommand("select * from " & Application.StartupPath & "\" & sciezka_do_pliku & " where e_i='W'  ;", xcn_start)
+                            Dim cmd_vat_ue1 As OleDbCommand = New OleDbCommand("select * from `" & Application.StartupPath & "\" & sciezka_do_pliku & "` where e_i='W'  ;", xcn_start)
                             dtr_start_nr = cmd_vat_ue1.ExecuteReader()
 
 
@@ -2941,11 +2940,11 @@ Partial Module mainModule
                         Next
 
                         If File.Exists(Application.StartupPath & "\" & sciezka_do_pliku & ".dbf") Then
-                            Dim cmd_vat_ue As OleDbCommand = New OleDbCommand("select count(*) from " & Application.StartupPath & "\" & sciezka_do_pliku & " where e_i='W'  ;", xcn_start)
+                            Dim cmd_vat_ue As OleDbCommand = New OleDbCommand("select count(*) from `" & Application.StartupPath & "\" & sciezka_do_pliku & "` where e_i='W'  ;", xcn_start)
                             ii = cmd_vat_ue.ExecuteScalar()
                             If ii > 5 Then
 
-                                Dim cmd_vat_ue1 As OleDbCommand = New OleDbCommand("select * from " & Application.StartupPath & "\" & sciezka_do_pliku & " where e_i='W'  ;", xcn_start)
+                                Dim cmd_vat_ue1 As OleDbCommand = New OleDbCommand("select * from `" & Application.StartupPath & "\" & sciezka_do_pliku & "` where e_i='W'  ;", xcn_start)
                                 dtr_start_nr = cmd_vat_ue1.ExecuteReader()
 
 

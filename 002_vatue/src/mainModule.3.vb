@@ -21,13 +21,9 @@ Partial Module mainModule
         Dim mycommand As New OleDbCommand("select * from `firma` ;", mycon)
         Dim myreader As OleDbDataReader
         myreader = mycommand.ExecuteReader
-        ' The first row of firma is used. The result of Read is not checked, so the table must
-        ' hold at least one row for GetValue below to find a current row.
-        myreader.Read()
-        Dim mybank As String
-        ' Assigning the field to a String needs a non-null modb value, because a DBNull cannot be
-        ' converted to String.
-        mybank = myreader.GetValue(myreader.GetOrdinal("modb"))
+        ' The first row of firma is used. With no row, or a null modb, mybank stays "".
+        Dim mybank As String = ""
+        If myreader.Read() Then mybank = Convert.ToString(myreader.GetValue(myreader.GetOrdinal("modb")))
         Dim sett As Short = 0
 
         ' pola holds form fields by their printed position number: pola(10) is box 10 and pola(74)
@@ -63,9 +59,9 @@ Partial Module mainModule
         If System.IO.File.Exists(Application.StartupPath & "\" & sciezka_do_pliku & ".dbf") Then
 
             ' The table is named by the full folder path plus the file name, without the .dbf
-            ' extension, which Jet dBase accepts as a table reference. Spaces in the path would
-            ' break this unquoted SQL.
-            Dim mycommand1 = New OleDbCommand("select count(*) from " & Application.StartupPath & "\" & sciezka_do_pliku & " ;", mycon)
+            ' extension, which Jet dBase accepts as a table reference. The back quotes keep a space
+            ' in the path from breaking the SQL.
+            Dim mycommand1 = New OleDbCommand("select count(*) from `" & Application.StartupPath & "\" & sciezka_do_pliku & "` ;", mycon)
             ' ExecuteScalar returns the single count(*) value, converted here to the module-level
             ' row count.
             ilosc_rekordow = mycommand1.ExecuteScalar()
@@ -76,7 +72,7 @@ Partial Module mainModule
         ' every pola slot stays "" and the pages print the bare form layout with no taxpayer data.
         ' And evaluates both sides.
         If ilosc_rekordow > 0 And P00 = "" Then
-            Dim mycommand1 = New OleDbCommand("select * from " & Application.StartupPath & "\" & sciezka_do_pliku & " ;", mycon)
+            Dim mycommand1 = New OleDbCommand("select * from `" & Application.StartupPath & "\" & sciezka_do_pliku & "` ;", mycon)
             myreader = mycommand1.ExecuteReader
             ' Every row overwrites the same slots, so with several rows the values of the last row
             ' read are the ones printed. With no rows the loop does not run and the slots stay "".
@@ -414,11 +410,12 @@ Partial Module mainModule
                 e.Graphics.DrawString(DowTab, f045, System.Drawing.Brushes.Black, xx + 190 + 502, yPosition + 38, New StringFormat())
                 '*****************************************************************************************
                 DowTab = pola(6)
-                ' The office name is measured at 12 pt (f1). When it is wider than 692 units, it
-                ' is drawn at 10 pt (f08) and 2 lower to sit in the same box. Text is not wrapped
-                ' at either size, so a very long name can still run past the frame.
+                ' The office name is measured at 12 pt (f1). When it is wider than the 385 units
+                ' from its start to the end of box 6 at xx + 428, it is drawn at 10 pt (f08) and 2
+                ' lower to sit in the same box. Text is not wrapped at either size, so a very long
+                ' name can still run past the frame.
                 Dim pomiar As SizeF = e.Graphics.MeasureString(DowTab, f1)
-                If Convert.ToInt32(pomiar.Width) > 692 Then
+                If Convert.ToInt32(pomiar.Width) > 385 Then
                     e.Graphics.DrawString(DowTab, f08, System.Drawing.Brushes.Black, xx + 43, yPosition + 38 + 2, New StringFormat())
                 Else
                     e.Graphics.DrawString(DowTab, f1, System.Drawing.Brushes.Black, xx + 43, yPosition + 38, New StringFormat())

@@ -14,7 +14,7 @@ Partial Module mainModule
     Public vat_ue_c_licznik As String = "1"
 
     <System.Runtime.InteropServices.DllImportAttribute("kernel32", EntryPoint:="Sleep", ExactSpelling:=True, CharSet:=System.Runtime.InteropServices.CharSet.Ansi, SetLastError:=True)> _
-    Public Sub Sleep(ByVal dwMilliseconds As Long)
+    Public Sub Sleep(ByVal dwMilliseconds As Integer)
 
     End Sub
 
@@ -74,10 +74,10 @@ Partial Module mainModule
         wartosc_netto = "0"
         wartosc_zakupu = "0"
 
-        If System.IO.File.Exists("C:\Windows\System32\vatue.pri") = True Then drukowac_na_drukarke = System.IO.File.ReadAllText("C:\Windows\System32\vatue.pri", System.Text.Encoding.Default)
+        If System.IO.File.Exists("C:\Windows\System32\vatue.pri") = True Then drukowac_na_drukarke = System.IO.File.ReadAllText("C:\Windows\System32\vatue.pri", System.Text.Encoding.Default).TrimEnd(ControlChars.Cr, ControlChars.Lf)
         ' The local vatue.pri is read last, so it overrides the one in the system folder. The
-        ' whole file content is taken as the printer name.
-        If System.IO.File.Exists("vatue.pri") = True Then drukowac_na_drukarke = System.IO.File.ReadAllText("vatue.pri", System.Text.Encoding.Default)
+        ' whole file content, less a closing line break, is taken as the printer name.
+        If System.IO.File.Exists("vatue.pri") = True Then drukowac_na_drukarke = System.IO.File.ReadAllText("vatue.pri", System.Text.Encoding.Default).TrimEnd(ControlChars.Cr, ControlChars.Lf)
 
         Dim doc As New Drawing.Printing.PrintDocument
         ' Any other value, including a missing argument, prints with druk_vat7.

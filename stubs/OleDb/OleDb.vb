@@ -35,9 +35,10 @@ Namespace Global.System.Data.OleDb
         End Sub
 
         Public Function ExecuteReader() As OleDbDataReader
-            Dim query As Match = Regex.Match(sql, "^\s*select\s+(\*|count\(\*\))\s+from\s+(.+?)(?:\s+where\s+(\w+)\s*=\s*'([^']*)')?\s*;?\s*$", RegexOptions.IgnoreCase)
+            Dim query As Match = Regex.Match(sql, "^\s*select\s+(\*|count\(\*\))\s+from\s+(`[^`]+`|\S+)(?:\s+where\s+(\w+)\s*=\s*'([^']*)')?\s*;?\s*$", RegexOptions.IgnoreCase)
             If Not query.Success Then Throw New NotSupportedException("Nieobsługiwane zapytanie: " & sql)
-            ' A table is a name in back quotes or a path without extension, as Jet takes them.
+            ' A table is a name in back quotes or a path without extension, as Jet takes them: unquoted,
+            ' it ends at the first space.
             Dim table As String = query.Groups(2).Value.Trim("`"c).Replace("\"c, Path.DirectorySeparatorChar)
             Dim names As New List(Of String)
             Dim rows As New List(Of Object())
