@@ -116,7 +116,7 @@ Partial Public Class glowna : Inherits System.Windows.Forms.Form
             Case "2420" : Keys = "Urząd Skarbowy w Mikołowie"
             Case "2421" : Keys = "Urząd Skarbowy w Mysłowicach"
             Case "2422" : Keys = "Urząd Skarbowy w Myszkowie"
-            Case "2423" : Keys = "Urząd Skarbowy w Piekarach Śląskich "
+            Case "2423" : Keys = "Urząd Skarbowy w Piekarach Śląskich"
             Case "2424" : Keys = "Urząd Skarbowy w Pszczynie"
             Case "2425" : Keys = "Urząd Skarbowy w Raciborzu"
             Case "2426" : Keys = "Urząd Skarbowy w Rudzie Śląskiej"
