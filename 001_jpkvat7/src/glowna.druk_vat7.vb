@@ -176,10 +176,8 @@ Partial Public Class glowna
                             ' Amounts for the same field add up instead of replacing each other. A
                             ' second <p_20> is added to the first: "100.50" then "20" gives 120.5,
                             ' which N2 stores as "120,50" under a comma-decimal culture. A value that
-                            ' is not numeric is ignored and leaves the slot unchanged. The string
-                            ' index vx(i.ToString) is converted back to an integer, so it is the same
-                            ' slot as vx(i).
-                            vx(i.ToString) = Format(Convert.ToDouble(IIf(IsNumeric(vx(i.ToString)), vx(i.ToString), "0")) + Convert.ToDouble(x2.Replace(".", ",")), "N2")
+                            ' is not numeric is ignored and leaves the slot unchanged.
+                            vx(i) = Format(Convert.ToDouble(IIf(IsNumeric(vx(i)), vx(i), "0")) + Convert.ToDouble(liczba), "N2")
                         End If
                     End If
                     If Mid(linia_czyt.ToLower, 1, 11) = "<tns:p_540>" Or Mid(linia_czyt.ToLower, 1, 7) = "<p_540>" Then
