@@ -11,13 +11,13 @@ Partial Module mainModule
 
         '***************************************************************************************************************
 
-        Dim strFya_start_Provider As String = "Provider=Microsoft.Jet.OLEDB.4.0;" + _
+        Dim str_start_Provider As String = "Provider=Microsoft.Jet.OLEDB.4.0;" + _
                                               "Data Source=" + Application.StartupPath + ";Extended Properties=dBase IV"
         ' Jet 4.0 with Extended Properties=dBase IV treats the startup folder as the database
         ' and each .dbf file in it as a table. The queries below therefore name tables by path
         ' without the .dbf extension. The Jet 4.0 provider is available only to 32-bit
         ' processes.
-        Dim xcn_start As New OleDbConnection(strFya_start_Provider)
+        Dim xcn_start As New OleDbConnection(str_start_Provider)
         xcn_start.Open()
 
         ' The first row of firma is read below. With no row, or a null modb, path_data stays "".
@@ -38,7 +38,7 @@ Partial Module mainModule
         Dim pom(14) As String
         Dim tresc As String
 
-        Dim addrPODMIOT_IDG, addrPODMIOT_IDG1 As Pen
+        Dim cPenCienki, cPenRamki As Pen
         Dim cPen, cPenSredni, cPenGrube, ccPen As Pen
 
         For k As Integer = 0 To 14
@@ -159,7 +159,7 @@ Partial Module mainModule
                     ' Eight characters in the form ddMMyyyy. Field 16 later splits it as
                     ' characters 1 to 2 for the day, 3 to 4 for the month and 5 to 8 for the
                     ' year.
-                    data_wyp = Convert.ToString(Format(dtr_start_nr.GetValue(dtr_start_nr.GetOrdinal("data")), "ddMMyyyy"))
+                    data_wyp = Format(dtr_start_nr.GetValue(dtr_start_nr.GetOrdinal("data")), "ddMMyyyy")
 
 
                     ' Joins the three name parts with single spaces and skips the empty ones:
@@ -243,8 +243,8 @@ Partial Module mainModule
 
         ' The 0.5 pen draws the comb ticks under digit cells and the 1.0 pen draws frames.
         ' cPenSredni draws the checkbox shadows.
-        addrPODMIOT_IDG = New Pen(Color.Black, 0.5)
-        addrPODMIOT_IDG1 = New Pen(Color.Black, 1.0)
+        cPenCienki = New Pen(Color.Black, 0.5)
+        cPenRamki = New Pen(Color.Black, 1.0)
 
         cPen = New Pen(Color.Black, 1.5)
         cPenSredni = New Pen(Color.Black, 2)
@@ -259,8 +259,8 @@ Partial Module mainModule
                     If Convert.ToDouble(pom(i1)) = 0 Then
                         pom(i1) = ""
                     Else
-                        pom(i1) = Convert.ToString(Format(Convert.ToDouble(pom(i1)), "N2"))
-                        sumy_s = Convert.ToString(Format(Convert.ToDouble(pom(i1)) + sumy_s, "N2"))
+                        pom(i1) = Format(Convert.ToDouble(pom(i1)), "N2")
+                        sumy_s = Format(Convert.ToDouble(pom(i1)) + sumy_s, "N2")
                         licz_uslugi += 1
                     End If
                 End If
@@ -269,7 +269,7 @@ Partial Module mainModule
                 For i2 As Integer = 14 To 1 Step -1
                     If pom(i2) <> "" Then
                         pom(i2 + 1) = "-----"
-                        pom(i2 + 2) = Convert.ToString(Format(sumy_s, "N2"))
+                        pom(i2 + 2) = Format(sumy_s, "N2")
                         Exit For
                     End If
                 Next
@@ -306,7 +306,7 @@ Partial Module mainModule
             yPosition = yPosition + 13
 
             '-------------------------------------------------------------
-            e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition, 728, 1) 'linia wg wzoru
+            e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition, 728, 1) 'linia wg wzoru
             ' yPosition is 46 here on every page (20 + 8 + 13 + 5). Both the front and the
             ' back layouts start from it.
             yPosition = yPosition + 5
@@ -314,11 +314,11 @@ Partial Module mainModule
             ' Else branch only when strona is 2.
             If strona = 1 Then
 
-                e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition, 318, 30)
+                e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition, 318, 30)
                 e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(192, 192, 192)), rekord_start + 318, yPosition, 178, 30)
-                e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 318, yPosition, 178, 30)
+                e.Graphics.DrawRectangle(cPenRamki, rekord_start + 318, yPosition, 178, 30)
                 e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(192, 192, 192)), rekord_start + 318 + 178, yPosition, 70, 30)
-                e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 318 + 178, yPosition, 70, 30)
+                e.Graphics.DrawRectangle(cPenRamki, rekord_start + 318 + 178, yPosition, 70, 30)
 
                 tresc = "1. Identyfikator podatkowy NIP podatnika"
                 e.Graphics.DrawString(tresc, F_7B, Brushes.Black, rekord_start + 4, yPosition, New StringFormat)
@@ -331,9 +331,9 @@ Partial Module mainModule
                 e.Graphics.DrawString(tresc, F_11B, Brushes.Black, rekord_start + 38, yPosition + 11, New StringFormat)
                 ' NIP comb: a 200-wide baseline with 11 ticks 20 apart gives 10 digit cells
                 ' starting at x 67.
-                e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 67, yPosition + 27, rekord_start + 267, yPosition + 27)
+                e.Graphics.DrawLine(cPenCienki, rekord_start + 67, yPosition + 27, rekord_start + 267, yPosition + 27)
                 For i6 As Integer = 0 To 10
-                    e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 67 + (i6 * 20), yPosition + 27 - 3, rekord_start + 67 + (i6 * 20), yPosition + 27)
+                    e.Graphics.DrawLine(cPenCienki, rekord_start + 67 + (i6 * 20), yPosition + 27 - 3, rekord_start + 67 + (i6 * 20), yPosition + 27)
 
                 Next
 
@@ -377,13 +377,13 @@ Partial Module mainModule
                 e.Graphics.DrawString(tresc, F_11B, Brushes.Black, rekord_start + 199, yPosition + 26, New StringFormat)
 
                 e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 213, yPosition + 67, 98, 30)
-                e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 213, yPosition + 67, 98, 30)
+                e.Graphics.DrawRectangle(cPenRamki, rekord_start + 213, yPosition + 67, 98, 30)
                 tresc = "LUB"
                 e.Graphics.DrawString(tresc, F_10B, Brushes.Black, rekord_start + 322, yPosition + 82, New StringFormat)
                 e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 366, yPosition + 67, 77, 30)
-                e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 366, yPosition + 67, 77, 30)
+                e.Graphics.DrawRectangle(cPenRamki, rekord_start + 366, yPosition + 67, 77, 30)
                 e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 443, yPosition + 67, 116, 30)
-                e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 443, yPosition + 67, 116, 30)
+                e.Graphics.DrawRectangle(cPenRamki, rekord_start + 443, yPosition + 67, 116, 30)
                 tresc = "4. Miesiąc"
                 e.Graphics.DrawString(tresc, F_7B, Brushes.Black, rekord_start + 216, yPosition + 67, New StringFormat)
                 tresc = "5. Kwartał"
@@ -393,21 +393,21 @@ Partial Module mainModule
 
                 ' Month comb: two 20-wide cells from 240 to 280. The quarter comb has one cell
                 ' at 394 and the year comb four cells at 460.
-                e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 240, yPosition + 94, rekord_start + 240 + 40, yPosition + 94)
+                e.Graphics.DrawLine(cPenCienki, rekord_start + 240, yPosition + 94, rekord_start + 240 + 40, yPosition + 94)
                 For i6 As Integer = 0 To 2
-                    e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 240 + (i6 * 20), yPosition + 94 - 3, rekord_start + 240 + (i6 * 20), yPosition + 94)
+                    e.Graphics.DrawLine(cPenCienki, rekord_start + 240 + (i6 * 20), yPosition + 94 - 3, rekord_start + 240 + (i6 * 20), yPosition + 94)
 
                 Next
 
-                e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 394, yPosition + 94, rekord_start + 394 + 20, yPosition + 94)
+                e.Graphics.DrawLine(cPenCienki, rekord_start + 394, yPosition + 94, rekord_start + 394 + 20, yPosition + 94)
                 For i6 As Integer = 0 To 1
-                    e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 394 + (i6 * 20), yPosition + 94 - 3, rekord_start + 394 + (i6 * 20), yPosition + 94)
+                    e.Graphics.DrawLine(cPenCienki, rekord_start + 394 + (i6 * 20), yPosition + 94 - 3, rekord_start + 394 + (i6 * 20), yPosition + 94)
 
                 Next
 
-                e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 460, yPosition + 94, rekord_start + 460 + 80, yPosition + 94)
+                e.Graphics.DrawLine(cPenCienki, rekord_start + 460, yPosition + 94, rekord_start + 460 + 80, yPosition + 94)
                 For i6 As Integer = 0 To 4
-                    e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 460 + (i6 * 20), yPosition + 94 - 3, rekord_start + 460 + (i6 * 20), yPosition + 94)
+                    e.Graphics.DrawLine(cPenCienki, rekord_start + 460 + (i6 * 20), yPosition + 94 - 3, rekord_start + 460 + (i6 * 20), yPosition + 94)
 
                 Next
 
@@ -449,7 +449,7 @@ Partial Module mainModule
                 yPosition = yPosition + 100
 
                 e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(217, 217, 217)), rekord_start, yPosition, 728, 65)
-                e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition, 728, 65)
+                e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition, 728, 65)
 
                 tresc = "Podstawa prawna:"
                 e.Graphics.DrawString(tresc, F_7, Brushes.Black, rekord_start + 5, yPosition + 6, New StringFormat)
@@ -468,25 +468,25 @@ Partial Module mainModule
                 yPosition = yPosition + 65
 
 
-                e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition + 1, 728, 3)
+                e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition + 1, 728, 3)
 
 
                 e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(217, 217, 217)), rekord_start, yPosition + 5, 728, 52)
-                e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition + 5, 728, 52)
+                e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition + 5, 728, 52)
 
                 tresc = "A. MIEJSCE SKŁADANIA INFORMACJI"
                 e.Graphics.DrawString(tresc, F_12B, Brushes.Black, rekord_start + 10, yPosition + 6, New StringFormat)
                 e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 31, yPosition + 28, 697, 29)
-                e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31, yPosition + 28, 697, 29)
+                e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31, yPosition + 28, 697, 29)
                 tresc = "7. Urząd skarbowy, do którego adresowana jest informacja"
                 e.Graphics.DrawString(tresc, F_7B, Brushes.Black, rekord_start + 32, yPosition + 28, New StringFormat)
                 tresc = us
                 ' Measured at 12 pt to decide whether the office name fits in field 7.
-                Dim sizeses = e.Graphics.MeasureString(tresc, F_12)
+                Dim pomiar = e.Graphics.MeasureString(tresc, F_12)
 
                 ' The name drops from 12 pt to 10 pt, and 2 lower, when it measures over 692
                 ' wide. The field is 697 wide starting at x 31.
-                If System.Convert.ToInt32(sizeses.Width) > 692 Then
+                If System.Convert.ToInt32(pomiar.Width) > 692 Then
                     e.Graphics.DrawString(tresc, F_10, Brushes.Black, rekord_start + 43, yPosition + 38 + 2, New StringFormat)
                 Else
                     e.Graphics.DrawString(tresc, F_12, Brushes.Black, rekord_start + 43, yPosition + 38, New StringFormat)
@@ -495,11 +495,11 @@ Partial Module mainModule
 
                 yPosition = yPosition + 57
 
-                e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition + 1, 728, 3)
+                e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition + 1, 728, 3)
 
 
                 e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(217, 217, 217)), rekord_start, yPosition + 5, 728, 122)
-                e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition + 5, 728, 122)
+                e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition + 5, 728, 122)
 
                 tresc = "B. DANE IDENTYFIKACYJNE PODATNIKA"
                 e.Graphics.DrawString(tresc, F_12B, Brushes.Black, rekord_start + 10, yPosition + 6, New StringFormat)
@@ -509,9 +509,9 @@ Partial Module mainModule
                 e.Graphics.DrawString(tresc, F_8, Brushes.Black, rekord_start + 360, yPosition + 23, New StringFormat)
 
                 e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 31, yPosition + 37, 697, 30)
-                e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31, yPosition + 37, 697, 30)
+                e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31, yPosition + 37, 697, 30)
                 e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 31, yPosition + 37 + 30, 697, 60)
-                e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31, yPosition + 37 + 30, 697, 60)
+                e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31, yPosition + 37 + 30, 697, 60)
 
                 tresc = "8. Rodzaj podatnika"
                 e.Graphics.DrawString(tresc, F_7B, Brushes.Black, rekord_start + 32, yPosition + 37, New StringFormat)
@@ -523,11 +523,11 @@ Partial Module mainModule
                 ' and bottom edges showing beside the thin outline.
                 e.Graphics.DrawRectangle(cPenSredni, rekord_start + 190, yPosition + 51, 12, 12)
                 e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 190 - 1, yPosition + 51 - 1, 12, 12)
-                e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 190 - 1, yPosition + 51 - 1, 12, 12)
+                e.Graphics.DrawRectangle(cPenRamki, rekord_start + 190 - 1, yPosition + 51 - 1, 12, 12)
 
                 e.Graphics.DrawRectangle(cPenSredni, rekord_start + 540, yPosition + 51, 12, 12)
                 e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 540 - 1, yPosition + 51 - 1, 12, 12)
-                e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 540 - 1, yPosition + 51 - 1, 12, 12)
+                e.Graphics.DrawRectangle(cPenRamki, rekord_start + 540 - 1, yPosition + 51 - 1, 12, 12)
 
 
                 tresc = "1. podatnik niebędący osobą fizyczną"
@@ -558,12 +558,12 @@ Partial Module mainModule
 
                 yPosition = yPosition + 127
 
-                e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition + 1, 728, 3)
+                e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition + 1, 728, 3)
 
                 ' 402 plus the 5-unit gap gives 407, which is 71 for the title and headings
                 ' plus 12 rows × 28. The 407 advance after part C must stay equal to this.
                 e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(217, 217, 217)), rekord_start, yPosition + 5, 728, 402)
-                e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition + 5, 728, 402)
+                e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition + 5, 728, 402)
 
                 tresc = "C. INFORMACJA O WEWNĄTRZWSPÓLNOTOWYCH DOSTAWACH TOWARÓW"
                 e.Graphics.DrawString(tresc, F_12B, Brushes.Black, rekord_start + 10, yPosition + 6, New StringFormat)
@@ -572,16 +572,16 @@ Partial Module mainModule
 
                 ' Columns a to d: 66 + 289 + 232 + 110 = 697. They fill the field from x 31 to
                 ' the 728 frame edge.
-                e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31, yPosition + 28, 66, 35)
-                e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66, yPosition + 28, 289, 35)
-                e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66 + 289, yPosition + 28, 232, 35)
-                e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66 + 289 + 232, yPosition + 28, 110, 35)
+                e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31, yPosition + 28, 66, 35)
+                e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66, yPosition + 28, 289, 35)
+                e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66 + 289, yPosition + 28, 232, 35)
+                e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66 + 289 + 232, yPosition + 28, 110, 35)
 
                 ' The 8-high strip under the headings carries the column letters a to d.
-                e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31, yPosition + 28 + 35, 66, 8)
-                e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66, yPosition + 28 + 35, 289, 8)
-                e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66 + 289, yPosition + 28 + 35, 232, 8)
-                e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66 + 289 + 232, yPosition + 28 + 35, 110, 8)
+                e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31, yPosition + 28 + 35, 66, 8)
+                e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66, yPosition + 28 + 35, 289, 8)
+                e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66 + 289, yPosition + 28 + 35, 232, 8)
+                e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66 + 289 + 232, yPosition + 28 + 35, 110, 8)
 
                 tresc = "Kod"
                 e.Graphics.DrawString(tresc, F_8B, Brushes.Black, rekord_start + 50, yPosition + 31, New StringFormat)
@@ -619,22 +619,22 @@ Partial Module mainModule
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 31 + 66 + 289, yPosition + 71 + (i3 * 28), 232, 28)
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 31 + 66 + 289 + 232, yPosition + 71 + (i3 * 28), 110, 28)
 
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31, yPosition + 71 + (i3 * 28), 66, 28)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66, yPosition + 71 + (i3 * 28), 289, 28)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66 + 289, yPosition + 71 + (i3 * 28), 232, 28)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66 + 289 + 232, yPosition + 71 + (i3 * 28), 110, 28)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31, yPosition + 71 + (i3 * 28), 66, 28)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66, yPosition + 71 + (i3 * 28), 289, 28)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66 + 289, yPosition + 71 + (i3 * 28), 232, 28)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66 + 289 + 232, yPosition + 71 + (i3 * 28), 110, 28)
                     ' Two-cell comb for the country code, from 43 to 83.
-                    e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 43, yPosition + 96 + (i3 * 28), rekord_start + 43 + 40, yPosition + 96 + (i3 * 28))
+                    e.Graphics.DrawLine(cPenCienki, rekord_start + 43, yPosition + 96 + (i3 * 28), rekord_start + 43 + 40, yPosition + 96 + (i3 * 28))
 
                     For i4 As Integer = 0 To 2
-                        e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 43 + (i4 * 20), yPosition + 96 - 3 + (i3 * 28), rekord_start + 43 + (i4 * 20), yPosition + 96 + (i3 * 28))
+                        e.Graphics.DrawLine(cPenCienki, rekord_start + 43 + (i4 * 20), yPosition + 96 - 3 + (i3 * 28), rekord_start + 43 + (i4 * 20), yPosition + 96 + (i3 * 28))
 
                     Next
 
                     ' Checkbox for column d, with the same shadow construction as field 8.
                     e.Graphics.DrawRectangle(cPenSredni, rekord_start + 670, yPosition + 81 + (i3 * 28), 12, 12)
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 670 - 1, yPosition + 81 - 1 + (i3 * 28), 12, 12)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 670 - 1, yPosition + 81 - 1 + (i3 * 28), 12, 12)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 670 - 1, yPosition + 81 - 1 + (i3 * 28), 12, 12)
 
                 Next
 
@@ -712,28 +712,28 @@ Partial Module mainModule
                 '--------------------------------------------------------- vat-ue /A
                 yPosition = yPosition + 407
 
-                e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition + 1, 728, 3)
+                e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition + 1, 728, 3)
 
 
                 ' 206 + 5 = 211 = 71 + 5 rows × 28. Part D starts at y 832, so it ends at
                 ' 1043, above the footer at 1077.
                 e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(217, 217, 217)), rekord_start, yPosition + 5, 728, 206)
-                e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition + 5, 728, 206)
+                e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition + 5, 728, 206)
 
                 tresc = "D. INFORMACJA O WEWNĄTRZWSPÓLNOTOWYCH NABYCIACH TOWARÓW"
                 e.Graphics.DrawString(tresc, F_12B, Brushes.Black, rekord_start + 10, yPosition + 6, New StringFormat)
                 tresc = "1)"
                 e.Graphics.DrawString(tresc, F_8B, Brushes.Black, rekord_start + 632, yPosition + 7, New StringFormat)
 
-                e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31, yPosition + 28, 66, 35)
-                e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66, yPosition + 28, 289, 35)
-                e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66 + 289, yPosition + 28, 232, 35)
-                e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66 + 289 + 232, yPosition + 28, 110, 35)
+                e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31, yPosition + 28, 66, 35)
+                e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66, yPosition + 28, 289, 35)
+                e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66 + 289, yPosition + 28, 232, 35)
+                e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66 + 289 + 232, yPosition + 28, 110, 35)
 
-                e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31, yPosition + 28 + 35, 66, 8)
-                e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66, yPosition + 28 + 35, 289, 8)
-                e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66 + 289, yPosition + 28 + 35, 232, 8)
-                e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66 + 289 + 232, yPosition + 28 + 35, 110, 8)
+                e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31, yPosition + 28 + 35, 66, 8)
+                e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66, yPosition + 28 + 35, 289, 8)
+                e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66 + 289, yPosition + 28 + 35, 232, 8)
+                e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66 + 289 + 232, yPosition + 28 + 35, 110, 8)
 
                 tresc = "Kod"
                 e.Graphics.DrawString(tresc, F_8B, Brushes.Black, rekord_start + 50, yPosition + 31, New StringFormat)
@@ -767,20 +767,20 @@ Partial Module mainModule
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 31 + 66 + 289, yPosition + 71 + (i3 * 28), 232, 28)
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 31 + 66 + 289 + 232, yPosition + 71 + (i3 * 28), 110, 28)
 
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31, yPosition + 71 + (i3 * 28), 66, 28)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66, yPosition + 71 + (i3 * 28), 289, 28)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66 + 289, yPosition + 71 + (i3 * 28), 232, 28)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66 + 289 + 232, yPosition + 71 + (i3 * 28), 110, 28)
-                    e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 43, yPosition + 96 + (i3 * 28), rekord_start + 43 + 40, yPosition + 96 + (i3 * 28))
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31, yPosition + 71 + (i3 * 28), 66, 28)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66, yPosition + 71 + (i3 * 28), 289, 28)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66 + 289, yPosition + 71 + (i3 * 28), 232, 28)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66 + 289 + 232, yPosition + 71 + (i3 * 28), 110, 28)
+                    e.Graphics.DrawLine(cPenCienki, rekord_start + 43, yPosition + 96 + (i3 * 28), rekord_start + 43 + 40, yPosition + 96 + (i3 * 28))
 
                     For i4 As Integer = 0 To 2
-                        e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 43 + (i4 * 20), yPosition + 96 - 3 + (i3 * 28), rekord_start + 43 + (i4 * 20), yPosition + 96 + (i3 * 28))
+                        e.Graphics.DrawLine(cPenCienki, rekord_start + 43 + (i4 * 20), yPosition + 96 - 3 + (i3 * 28), rekord_start + 43 + (i4 * 20), yPosition + 96 + (i3 * 28))
 
                     Next
 
                     e.Graphics.DrawRectangle(cPenSredni, rekord_start + 670, yPosition + 81 + (i3 * 28), 12, 12)
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 670 - 1, yPosition + 81 - 1 + (i3 * 28), 12, 12)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 670 - 1, yPosition + 81 - 1 + (i3 * 28), 12, 12)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 670 - 1, yPosition + 81 - 1 + (i3 * 28), 12, 12)
 
                 Next
 
@@ -835,11 +835,11 @@ Partial Module mainModule
 
 
                 '/////////////////////////////////////////////////////////
-                e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 580, 1077, 95, 22)
+                e.Graphics.DrawRectangle(cPenRamki, rekord_start + 580, 1077, 95, 22)
                 ' The footer sits at a fixed y of 1077. Front sides put it at the right
                 ' (rekord_start + 580), back sides at the left margin (rekord_start + 5).
                 ' Every section must end above 1077.
-                e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 580 + 95, 1077, 50, 22)
+                e.Graphics.DrawRectangle(cPenRamki, rekord_start + 580 + 95, 1077, 50, 22)
                 tresc = "VAT-UE"
                 e.Graphics.DrawString(tresc, F_12B, Brushes.Black, rekord_start + 590, 1079, New StringFormat)
                 tresc = "(3)"
@@ -880,7 +880,7 @@ Partial Module mainModule
                     ' The back opens with part D rows 6 to 12: 7 rows × 28 = 196, starting
                     ' right under the rule at y 46.
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(217, 217, 217)), rekord_start, yPosition, 728, 196)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition, 728, 196)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition, 728, 196)
                     For i3 As Integer = 0 To 6
 
                         ' Labels run from 6 to 12. i3 below 4 covers the one-digit labels 6 to
@@ -900,24 +900,24 @@ Partial Module mainModule
                         e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 31 + 66 + 289, yPosition + (i3 * 28), 232, 28)
                         e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 31 + 66 + 289 + 232, yPosition + (i3 * 28), 110, 28)
 
-                        e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31, yPosition + (i3 * 28), 66, 28)
-                        e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66, yPosition + (i3 * 28), 289, 28)
-                        e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66 + 289, yPosition + (i3 * 28), 232, 28)
-                        e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66 + 289 + 232, yPosition + (i3 * 28), 110, 28)
+                        e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31, yPosition + (i3 * 28), 66, 28)
+                        e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66, yPosition + (i3 * 28), 289, 28)
+                        e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66 + 289, yPosition + (i3 * 28), 232, 28)
+                        e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66 + 289 + 232, yPosition + (i3 * 28), 110, 28)
 
                         ' Comb baseline 25 below each row top, the same as 96 - 71 on the
                         ' front grids.
-                        e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 43, yPosition + 25 + (i3 * 28), rekord_start + 43 + 40, yPosition + 25 + (i3 * 28))
+                        e.Graphics.DrawLine(cPenCienki, rekord_start + 43, yPosition + 25 + (i3 * 28), rekord_start + 43 + 40, yPosition + 25 + (i3 * 28))
 
                         For i4 As Integer = 0 To 2
-                            e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 43 + (i4 * 20), yPosition + 25 - 3 + (i3 * 28), rekord_start + 43 + (i4 * 20), yPosition + 25 + (i3 * 28))
+                            e.Graphics.DrawLine(cPenCienki, rekord_start + 43 + (i4 * 20), yPosition + 25 - 3 + (i3 * 28), rekord_start + 43 + (i4 * 20), yPosition + 25 + (i3 * 28))
 
                         Next
 
                         ' Checkbox 10 below the row top, matching 81 - 71 on the front grids.
                         e.Graphics.DrawRectangle(cPenSredni, rekord_start + 670, yPosition + 10 + (i3 * 28), 12, 12)
                         e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 670 - 1, yPosition + 10 - 1 + (i3 * 28), 12, 12)
-                        e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 670 - 1, yPosition + 10 - 1 + (i3 * 28), 12, 12)
+                        e.Graphics.DrawRectangle(cPenRamki, rekord_start + 670 - 1, yPosition + 10 - 1 + (i3 * 28), 12, 12)
 
                     Next
 
@@ -978,27 +978,27 @@ Partial Module mainModule
                     '--------------------------------------------------------- vat-ue /B
                     yPosition = yPosition + 196
 
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition + 1, 728, 3)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition + 1, 728, 3)
 
 
                     ' 402 again: 71 + 12 rows × 28 for part E.
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(217, 217, 217)), rekord_start, yPosition + 5, 728, 402)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition + 5, 728, 402)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition + 5, 728, 402)
 
                     tresc = "E. INFORMACJA O WEWNĄTRZWSPÓLNOTOWYM ŚWIADCZENIU USŁUG"
                     e.Graphics.DrawString(tresc, F_12B, Brushes.Black, rekord_start + 10, yPosition + 6, New StringFormat)
                     tresc = "1)"
                     e.Graphics.DrawString(tresc, F_8B, Brushes.Black, rekord_start + 603, yPosition + 7, New StringFormat)
 
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31, yPosition + 28, 66, 35)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66, yPosition + 28, 289, 35)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31, yPosition + 28, 66, 35)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66, yPosition + 28, 289, 35)
                     ' Part E has no triangular-transaction column, so column c widens to 342
                     ' (232 + 110) and the row still spans 697.
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66 + 289, yPosition + 28, 342, 35)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66 + 289, yPosition + 28, 342, 35)
 
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31, yPosition + 28 + 35, 66, 8)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66, yPosition + 28 + 35, 289, 8)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66 + 289, yPosition + 28 + 35, 342, 8)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31, yPosition + 28 + 35, 66, 8)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66, yPosition + 28 + 35, 289, 8)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66 + 289, yPosition + 28 + 35, 342, 8)
 
                     tresc = "Kod"
                     e.Graphics.DrawString(tresc, F_8B, Brushes.Black, rekord_start + 50, yPosition + 31, New StringFormat)
@@ -1027,13 +1027,13 @@ Partial Module mainModule
                         e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 31, yPosition + 71 + (i3 * 28), 66, 28)
                         e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 31 + 66, yPosition + 71 + (i3 * 28), 289, 28)
                         e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 31 + 66 + 289, yPosition + 71 + (i3 * 28), 342, 28)
-                        e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31, yPosition + 71 + (i3 * 28), 66, 28)
-                        e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66, yPosition + 71 + (i3 * 28), 289, 28)
-                        e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66 + 289, yPosition + 71 + (i3 * 28), 342, 28)
-                        e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 43, yPosition + 96 + (i3 * 28), rekord_start + 43 + 40, yPosition + 96 + (i3 * 28))
+                        e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31, yPosition + 71 + (i3 * 28), 66, 28)
+                        e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66, yPosition + 71 + (i3 * 28), 289, 28)
+                        e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66 + 289, yPosition + 71 + (i3 * 28), 342, 28)
+                        e.Graphics.DrawLine(cPenCienki, rekord_start + 43, yPosition + 96 + (i3 * 28), rekord_start + 43 + 40, yPosition + 96 + (i3 * 28))
 
                         For i4 As Integer = 0 To 2
-                            e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 43 + (i4 * 20), yPosition + 96 - 3 + (i3 * 28), rekord_start + 43 + (i4 * 20), yPosition + 96 + (i3 * 28))
+                            e.Graphics.DrawLine(cPenCienki, rekord_start + 43 + (i4 * 20), yPosition + 96 - 3 + (i3 * 28), rekord_start + 43 + (i4 * 20), yPosition + 96 + (i3 * 28))
 
                         Next
 
@@ -1097,12 +1097,12 @@ Partial Module mainModule
                     '-----------------------------------------------------------------------------
                     yPosition = yPosition + 407
 
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition + 1, 728, 3)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition + 1, 728, 3)
 
 
                     ' Section F is 61 high plus the 5 gap, so the advance after it is 66.
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(217, 217, 217)), rekord_start, yPosition + 5, 728, 61)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition + 5, 728, 61)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition + 5, 728, 61)
 
                     tresc = "F. INFORMACJA O ZAŁĄCZNIKACH"
                     e.Graphics.DrawString(tresc, F_12B, Brushes.Black, rekord_start + 10, yPosition + 6, New StringFormat)
@@ -1111,9 +1111,9 @@ Partial Module mainModule
 
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 31, yPosition + 38, 697, 29)
                     ' Three boxes of 232, 232 and 233 share the 697 width.
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31, yPosition + 37, 232, 29)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 232, yPosition + 37, 232, 29)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 232 + 232, yPosition + 37, 233, 29)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31, yPosition + 37, 232, 29)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 232, yPosition + 37, 232, 29)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 232 + 232, yPosition + 37, 233, 29)
 
                     tresc = "10. VAT-UE/A"
                     e.Graphics.DrawString(tresc, F_7B, Brushes.Black, rekord_start + 32, yPosition + 38, New StringFormat)
@@ -1123,21 +1123,21 @@ Partial Module mainModule
                     e.Graphics.DrawString(tresc, F_7B, Brushes.Black, rekord_start + 32 + 232 + 232, yPosition + 38, New StringFormat)
 
                     ' Two-cell combs for fields 10, 11 and 12 at 133, 353 and 573.
-                    e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 133, yPosition + 63, rekord_start + 133 + 40, yPosition + 63)
+                    e.Graphics.DrawLine(cPenCienki, rekord_start + 133, yPosition + 63, rekord_start + 133 + 40, yPosition + 63)
                     For i6 As Integer = 0 To 2
-                        e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 133 + (i6 * 20), yPosition + 63 - 3, rekord_start + 133 + (i6 * 20), yPosition + 63)
+                        e.Graphics.DrawLine(cPenCienki, rekord_start + 133 + (i6 * 20), yPosition + 63 - 3, rekord_start + 133 + (i6 * 20), yPosition + 63)
 
                     Next
 
-                    e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 353, yPosition + 63, rekord_start + 353 + 40, yPosition + 63)
+                    e.Graphics.DrawLine(cPenCienki, rekord_start + 353, yPosition + 63, rekord_start + 353 + 40, yPosition + 63)
                     For i6 As Integer = 0 To 2
-                        e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 353 + (i6 * 20), yPosition + 63 - 3, rekord_start + 353 + (i6 * 20), yPosition + 63)
+                        e.Graphics.DrawLine(cPenCienki, rekord_start + 353 + (i6 * 20), yPosition + 63 - 3, rekord_start + 353 + (i6 * 20), yPosition + 63)
 
                     Next
 
-                    e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 573, yPosition + 63, rekord_start + 573 + 40, yPosition + 63)
+                    e.Graphics.DrawLine(cPenCienki, rekord_start + 573, yPosition + 63, rekord_start + 573 + 40, yPosition + 63)
                     For i6 As Integer = 0 To 2
-                        e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 573 + (i6 * 20), yPosition + 63 - 3, rekord_start + 573 + (i6 * 20), yPosition + 63)
+                        e.Graphics.DrawLine(cPenCienki, rekord_start + 573 + (i6 * 20), yPosition + 63 - 3, rekord_start + 573 + (i6 * 20), yPosition + 63)
 
                     Next
 
@@ -1182,26 +1182,26 @@ Partial Module mainModule
 
                     yPosition = yPosition + 66
 
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition + 1, 728, 3)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition + 1, 728, 3)
 
 
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(217, 217, 217)), rekord_start, yPosition + 5, 728, 91)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition + 5, 728, 91)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition + 5, 728, 91)
 
                     tresc = "G. PODPIS PODATNIKA LUB OSOBY REPREZENTUJĄCEJ PODATNIKA"
                     e.Graphics.DrawString(tresc, F_12B, Brushes.Black, rekord_start + 10, yPosition + 6, New StringFormat)
 
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 31, yPosition + 32, 348, 32)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31, yPosition + 32, 348, 32)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31, yPosition + 32, 348, 32)
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 31 + 348, yPosition + 32, 349, 32)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 348, yPosition + 32, 349, 32)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 348, yPosition + 32, 349, 32)
 
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 31, yPosition + 32 + 32, 170, 32)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31, yPosition + 32 + 32, 170, 32)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31, yPosition + 32 + 32, 170, 32)
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 31 + 170, yPosition + 32 + 32, 210, 32)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 170, yPosition + 32 + 32, 210, 32)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 170, yPosition + 32 + 32, 210, 32)
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 31 + 170 + 210, yPosition + 32 + 32, 317, 32)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 170 + 210, yPosition + 32 + 32, 317, 32)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 170 + 210, yPosition + 32 + 32, 317, 32)
 
                     tresc = "13. Imię"
                     e.Graphics.DrawString(tresc, F_7B, Brushes.Black, rekord_start + 32, yPosition + 33, New StringFormat)
@@ -1219,29 +1219,29 @@ Partial Module mainModule
 
                     ' Date combs for field 16: day cells at 220, month cells at 268, year
                     ' cells at 316. The digits are drawn 3 inside each comb.
-                    e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 220, yPosition + 93, rekord_start + 220 + 40, yPosition + 93)
+                    e.Graphics.DrawLine(cPenCienki, rekord_start + 220, yPosition + 93, rekord_start + 220 + 40, yPosition + 93)
 
                     For i6 As Integer = 0 To 2
-                        e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 220 + (i6 * 20), yPosition + 93 - 3, rekord_start + 220 + (i6 * 20), yPosition + 93)
+                        e.Graphics.DrawLine(cPenCienki, rekord_start + 220 + (i6 * 20), yPosition + 93 - 3, rekord_start + 220 + (i6 * 20), yPosition + 93)
 
                     Next
 
                     ' Short dashes between the day, month and year combs.
-                    e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 220 + 40 + 3, yPosition + 93, rekord_start + 220 + 40 + 5, yPosition + 93)
+                    e.Graphics.DrawLine(cPenCienki, rekord_start + 220 + 40 + 3, yPosition + 93, rekord_start + 220 + 40 + 5, yPosition + 93)
 
-                    e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 220 + 48, yPosition + 93, rekord_start + 220 + 48 + 40, yPosition + 93)
+                    e.Graphics.DrawLine(cPenCienki, rekord_start + 220 + 48, yPosition + 93, rekord_start + 220 + 48 + 40, yPosition + 93)
 
                     For i6 As Integer = 0 To 2
-                        e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 220 + 48 + (i6 * 20), yPosition + 93 - 3, rekord_start + 220 + 48 + (i6 * 20), yPosition + 93)
+                        e.Graphics.DrawLine(cPenCienki, rekord_start + 220 + 48 + (i6 * 20), yPosition + 93 - 3, rekord_start + 220 + 48 + (i6 * 20), yPosition + 93)
 
                     Next
 
-                    e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 220 + 40 + 48 + 3, yPosition + 93, rekord_start + 220 + 40 + 48 + 5, yPosition + 93)
+                    e.Graphics.DrawLine(cPenCienki, rekord_start + 220 + 40 + 48 + 3, yPosition + 93, rekord_start + 220 + 40 + 48 + 5, yPosition + 93)
 
-                    e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 220 + 48 + 48, yPosition + 93, rekord_start + 220 + 48 + 48 + 80, yPosition + 93)
+                    e.Graphics.DrawLine(cPenCienki, rekord_start + 220 + 48 + 48, yPosition + 93, rekord_start + 220 + 48 + 48 + 80, yPosition + 93)
 
                     For i6 As Integer = 0 To 4
-                        e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 220 + 48 + 48 + (i6 * 20), yPosition + 93 - 3, rekord_start + 220 + 48 + 48 + (i6 * 20), yPosition + 93)
+                        e.Graphics.DrawLine(cPenCienki, rekord_start + 220 + 48 + 48 + (i6 * 20), yPosition + 93 - 3, rekord_start + 220 + 48 + 48 + (i6 * 20), yPosition + 93)
 
                     Next
 
@@ -1282,11 +1282,11 @@ Partial Module mainModule
                     yPosition = yPosition + 96
 
 
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition + 1, 728, 3)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition + 1, 728, 3)
 
 
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(217, 217, 217)), rekord_start, yPosition + 5, 728, 185)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition + 5, 728, 185)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition + 5, 728, 185)
 
                     tresc = "H. ADNOTACJE URZĘDU SKARBOWEGO"
                     e.Graphics.DrawString(tresc, F_12B, Brushes.Black, rekord_start + 10, yPosition + 6, New StringFormat)
@@ -1294,9 +1294,9 @@ Partial Module mainModule
                     ' The grey area marks fields the tax office fills. Field 18 takes 128 and
                     ' fields 19 and 20 the remaining 34: 28 + 128 + 34 = 190.
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(192, 192, 192)), rekord_start + 31, yPosition + 28, 697, 162)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31, yPosition + 28, 697, 128)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31, yPosition + 28 + 90 + 38, 348, 34)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 348, yPosition + 28 + 90 + 38, 349, 34)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31, yPosition + 28, 697, 128)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31, yPosition + 28 + 90 + 38, 348, 34)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 348, yPosition + 28 + 90 + 38, 349, 34)
 
                     tresc = "18. Uwagi urzędu skarbowego"
                     e.Graphics.DrawString(tresc, F_7B, Brushes.Black, rekord_start + 32, yPosition + 29, New StringFormat)
@@ -1322,10 +1322,10 @@ Partial Module mainModule
 
 
                     '/////////////////////////////////////////////////////////
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 5, 1077, 95, 22)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 5, 1077, 95, 22)
                     ' Back-side footer at the left margin, with "2" of "/2" marking the second
                     ' side of the sheet.
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 5 + 95, 1077, 50, 22)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 5 + 95, 1077, 50, 22)
 
 
                     tresc = "VAT-UE"
@@ -1407,17 +1407,17 @@ Partial Module mainModule
                 yPosition = yPosition + 13
 
 
-                e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition, 728, 1)
+                e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition, 728, 1)
                 yPosition = yPosition + 5
                 ' Front of a VAT-UE/A attachment: the same NIP strip and title band as the
                 ' main form, plus field 7 for the attachment number.
                 If strona = 1 Then
 
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition, 318, 30)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition, 318, 30)
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(192, 192, 192)), rekord_start + 318, yPosition, 178, 30)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 318, yPosition, 178, 30)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 318, yPosition, 178, 30)
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(192, 192, 192)), rekord_start + 318 + 178, yPosition, 70, 30)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 318 + 178, yPosition, 70, 30)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 318 + 178, yPosition, 70, 30)
 
                     tresc = "1. Identyfikator podatkowy NIP podatnika"
                     e.Graphics.DrawString(tresc, F_7B, Brushes.Black, rekord_start + 4, yPosition, New StringFormat)
@@ -1428,9 +1428,9 @@ Partial Module mainModule
 
                     tresc = "PL"
                     e.Graphics.DrawString(tresc, F_11B, Brushes.Black, rekord_start + 38, yPosition + 11, New StringFormat)
-                    e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 67, yPosition + 27, rekord_start + 267, yPosition + 27)
+                    e.Graphics.DrawLine(cPenCienki, rekord_start + 67, yPosition + 27, rekord_start + 267, yPosition + 27)
                     For i6 As Integer = 0 To 10
-                        e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 67 + (i6 * 20), yPosition + 27 - 3, rekord_start + 67 + (i6 * 20), yPosition + 27)
+                        e.Graphics.DrawLine(cPenCienki, rekord_start + 67 + (i6 * 20), yPosition + 27 - 3, rekord_start + 67 + (i6 * 20), yPosition + 27)
 
                     Next
 
@@ -1466,17 +1466,17 @@ Partial Module mainModule
                     e.Graphics.DrawString(tresc, F_11B, Brushes.Black, rekord_start + 270, yPosition + 26, New StringFormat)
 
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 213, yPosition + 67, 98, 30)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 213, yPosition + 67, 98, 30)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 213, yPosition + 67, 98, 30)
                     tresc = "LUB"
                     e.Graphics.DrawString(tresc, F_10B, Brushes.Black, rekord_start + 322, yPosition + 82, New StringFormat)
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 366, yPosition + 67, 77, 30)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 366, yPosition + 67, 77, 30)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 366, yPosition + 67, 77, 30)
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 443, yPosition + 67, 116, 30)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 443, yPosition + 67, 116, 30)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 443, yPosition + 67, 116, 30)
                     ' The field 7 box exists only on attachments. It holds the running
                     ' attachment number.
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 586, yPosition + 67, 98, 30)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 586, yPosition + 67, 98, 30)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 586, yPosition + 67, 98, 30)
                     tresc = "4. Miesiąc"
                     e.Graphics.DrawString(tresc, F_7B, Brushes.Black, rekord_start + 216, yPosition + 67, New StringFormat)
                     tresc = "5. Kwartał"
@@ -1486,21 +1486,21 @@ Partial Module mainModule
                     tresc = "7. Numer załącznika"
                     e.Graphics.DrawString(tresc, F_7B, Brushes.Black, rekord_start + 587, yPosition + 67, New StringFormat)
 
-                    e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 240, yPosition + 94, rekord_start + 240 + 40, yPosition + 94)
+                    e.Graphics.DrawLine(cPenCienki, rekord_start + 240, yPosition + 94, rekord_start + 240 + 40, yPosition + 94)
                     For i6 As Integer = 0 To 2
-                        e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 240 + (i6 * 20), yPosition + 94 - 3, rekord_start + 240 + (i6 * 20), yPosition + 94)
+                        e.Graphics.DrawLine(cPenCienki, rekord_start + 240 + (i6 * 20), yPosition + 94 - 3, rekord_start + 240 + (i6 * 20), yPosition + 94)
 
                     Next
 
-                    e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 394, yPosition + 94, rekord_start + 394 + 20, yPosition + 94)
+                    e.Graphics.DrawLine(cPenCienki, rekord_start + 394, yPosition + 94, rekord_start + 394 + 20, yPosition + 94)
                     For i6 As Integer = 0 To 1
-                        e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 394 + (i6 * 20), yPosition + 94 - 3, rekord_start + 394 + (i6 * 20), yPosition + 94)
+                        e.Graphics.DrawLine(cPenCienki, rekord_start + 394 + (i6 * 20), yPosition + 94 - 3, rekord_start + 394 + (i6 * 20), yPosition + 94)
 
                     Next
 
-                    e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 460, yPosition + 94, rekord_start + 460 + 80, yPosition + 94)
+                    e.Graphics.DrawLine(cPenCienki, rekord_start + 460, yPosition + 94, rekord_start + 460 + 80, yPosition + 94)
                     For i6 As Integer = 0 To 4
-                        e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 460 + (i6 * 20), yPosition + 94 - 3, rekord_start + 460 + (i6 * 20), yPosition + 94)
+                        e.Graphics.DrawLine(cPenCienki, rekord_start + 460 + (i6 * 20), yPosition + 94 - 3, rekord_start + 460 + (i6 * 20), yPosition + 94)
 
                     Next
 
@@ -1535,9 +1535,9 @@ Partial Module mainModule
                         tresc = Mid((rok), i7, 1)
                         e.Graphics.DrawString(tresc, F_12, Brushes.Black, rekord_start + 463 + ((i7 - 1) * 20), yPosition + 77, New StringFormat)
                     Next
-                    e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 615, yPosition + 94, rekord_start + 615 + 40, yPosition + 94)
+                    e.Graphics.DrawLine(cPenCienki, rekord_start + 615, yPosition + 94, rekord_start + 615 + 40, yPosition + 94)
                     For i6 As Integer = 0 To 2
-                        e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 615 + (i6 * 20), yPosition + 94 - 3, rekord_start + 615 + (i6 * 20), yPosition + 94)
+                        e.Graphics.DrawLine(cPenCienki, rekord_start + 615 + (i6 * 20), yPosition + 94 - 3, rekord_start + 615 + (i6 * 20), yPosition + 94)
 
                     Next
 
@@ -1556,7 +1556,7 @@ Partial Module mainModule
                     yPosition = yPosition + 100
                     ' The 35-high note band moves the taxpayer section down to y 211.
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(217, 217, 217)), rekord_start, yPosition, 728, 35)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition, 728, 35)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition, 728, 35)
                     tresc = "Formularz może być składany jedynie jako załącznik do formularza VAT-UE."
                     e.Graphics.DrawString(tresc, F_7, Brushes.Black, rekord_start + 5, yPosition + 6, New StringFormat)
                     tresc = "Wypełnia się tylko w przypadku, gdy liczba kontrahentów (nabywców) przekracza liczbę wierszy przeznaczonych do ich wpisywania w części C formularza VAT-UE."
@@ -1565,11 +1565,11 @@ Partial Module mainModule
 
                     yPosition = yPosition + 35
 
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition + 1, 728, 3)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition + 1, 728, 3)
 
 
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(217, 217, 217)), rekord_start, yPosition + 5, 728, 122)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition + 5, 728, 122)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition + 5, 728, 122)
 
                     tresc = "A. DANE IDENTYFIKACYJNE PODATNIKA"
                     e.Graphics.DrawString(tresc, F_12B, Brushes.Black, rekord_start + 10, yPosition + 6, New StringFormat)
@@ -1579,9 +1579,9 @@ Partial Module mainModule
                     e.Graphics.DrawString(tresc, F_8, Brushes.Black, rekord_start + 360, yPosition + 23, New StringFormat)
 
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 31, yPosition + 37, 697, 30)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31, yPosition + 37, 697, 30)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31, yPosition + 37, 697, 30)
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 31, yPosition + 37 + 30, 697, 60)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31, yPosition + 37 + 30, 697, 60)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31, yPosition + 37 + 30, 697, 60)
 
                     tresc = "8. Rodzaj podatnika"
                     e.Graphics.DrawString(tresc, F_7B, Brushes.Black, rekord_start + 32, yPosition + 37, New StringFormat)
@@ -1590,11 +1590,11 @@ Partial Module mainModule
 
                     e.Graphics.DrawRectangle(cPenSredni, rekord_start + 190, yPosition + 51, 12, 12)
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 190 - 1, yPosition + 51 - 1, 12, 12)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 190 - 1, yPosition + 51 - 1, 12, 12)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 190 - 1, yPosition + 51 - 1, 12, 12)
 
                     e.Graphics.DrawRectangle(cPenSredni, rekord_start + 540, yPosition + 51, 12, 12)
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 540 - 1, yPosition + 51 - 1, 12, 12)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 540 - 1, yPosition + 51 - 1, 12, 12)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 540 - 1, yPosition + 51 - 1, 12, 12)
 
                     tresc = "1. podatnik niebędący osobą fizyczną"
                     e.Graphics.DrawString(tresc, F_7, Brushes.Black, rekord_start + 205, yPosition + 54, New StringFormat)
@@ -1620,25 +1620,25 @@ Partial Module mainModule
 
                     yPosition = yPosition + 127
 
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition + 1, 728, 3)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition + 1, 728, 3)
 
                     ' 710 + 5 = 715 = 71 + 23 rows × 28. Starting at y 338, the grid ends at
                     ' 1053, above the footer at 1077.
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(217, 217, 217)), rekord_start, yPosition + 5, 728, 710)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition + 5, 728, 710)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition + 5, 728, 710)
 
                     tresc = "B. INFORMACJA O WEWNĄTRZWSPÓLNOTOWYCH DOSTAWACH TOWARÓW"
                     e.Graphics.DrawString(tresc, F_12B, Brushes.Black, rekord_start + 10, yPosition + 6, New StringFormat)
 
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31, yPosition + 28, 66, 35)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66, yPosition + 28, 289, 35)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66 + 289, yPosition + 28, 232, 35)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66 + 289 + 232, yPosition + 28, 110, 35)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31, yPosition + 28, 66, 35)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66, yPosition + 28, 289, 35)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66 + 289, yPosition + 28, 232, 35)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66 + 289 + 232, yPosition + 28, 110, 35)
 
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31, yPosition + 28 + 35, 66, 8)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66, yPosition + 28 + 35, 289, 8)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66 + 289, yPosition + 28 + 35, 232, 8)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66 + 289 + 232, yPosition + 28 + 35, 110, 8)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31, yPosition + 28 + 35, 66, 8)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66, yPosition + 28 + 35, 289, 8)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66 + 289, yPosition + 28 + 35, 232, 8)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66 + 289 + 232, yPosition + 28 + 35, 110, 8)
 
                     tresc = "Kod"
                     e.Graphics.DrawString(tresc, F_8B, Brushes.Black, rekord_start + 50, yPosition + 31, New StringFormat)
@@ -1673,20 +1673,20 @@ Partial Module mainModule
                         e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 31 + 66 + 289, yPosition + 71 + (i3 * 28), 232, 28)
                         e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 31 + 66 + 289 + 232, yPosition + 71 + (i3 * 28), 110, 28)
 
-                        e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31, yPosition + 71 + (i3 * 28), 66, 28)
-                        e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66, yPosition + 71 + (i3 * 28), 289, 28)
-                        e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66 + 289, yPosition + 71 + (i3 * 28), 232, 28)
-                        e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66 + 289 + 232, yPosition + 71 + (i3 * 28), 110, 28)
-                        e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 43, yPosition + 96 + (i3 * 28), rekord_start + 43 + 40, yPosition + 96 + (i3 * 28))
+                        e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31, yPosition + 71 + (i3 * 28), 66, 28)
+                        e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66, yPosition + 71 + (i3 * 28), 289, 28)
+                        e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66 + 289, yPosition + 71 + (i3 * 28), 232, 28)
+                        e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66 + 289 + 232, yPosition + 71 + (i3 * 28), 110, 28)
+                        e.Graphics.DrawLine(cPenCienki, rekord_start + 43, yPosition + 96 + (i3 * 28), rekord_start + 43 + 40, yPosition + 96 + (i3 * 28))
 
                         For i4 As Integer = 0 To 2
-                            e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 43 + (i4 * 20), yPosition + 96 - 3 + (i3 * 28), rekord_start + 43 + (i4 * 20), yPosition + 96 + (i3 * 28))
+                            e.Graphics.DrawLine(cPenCienki, rekord_start + 43 + (i4 * 20), yPosition + 96 - 3 + (i3 * 28), rekord_start + 43 + (i4 * 20), yPosition + 96 + (i3 * 28))
 
                         Next
 
                         e.Graphics.DrawRectangle(cPenSredni, rekord_start + 670, yPosition + 81 + (i3 * 28), 12, 12)
                         e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 670 - 1, yPosition + 81 - 1 + (i3 * 28), 12, 12)
-                        e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 670 - 1, yPosition + 81 - 1 + (i3 * 28), 12, 12)
+                        e.Graphics.DrawRectangle(cPenRamki, rekord_start + 670 - 1, yPosition + 81 - 1 + (i3 * 28), 12, 12)
 
                     Next
 
@@ -1754,8 +1754,8 @@ Partial Module mainModule
 
                     ' Front-side footer on the right, "1/2" marking the first side of the
                     ' attachment sheet.
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 580, 1077, 95, 22)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 580 + 95, 1077, 50, 22)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 580, 1077, 95, 22)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 580 + 95, 1077, 50, 22)
 
                     tresc = "VAT-UE/A"
                     e.Graphics.DrawString(tresc, F_12B, Brushes.Black, rekord_start + 582, 1079, New StringFormat)
@@ -1794,7 +1794,7 @@ Partial Module mainModule
                         ' 1008 = 36 rows × 28 from y 46, ending at 1054, above the footer at
                         ' 1077.
                         e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(217, 217, 217)), rekord_start, yPosition, 728, 1008)
-                        e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition, 728, 1008)
+                        e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition, 728, 1008)
 
                         For i3 As Integer = 0 To 35
 
@@ -1806,21 +1806,21 @@ Partial Module mainModule
                             e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 31 + 66 + 289, yPosition + (i3 * 28), 232, 28)
                             e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 31 + 66 + 289 + 232, yPosition + (i3 * 28), 110, 28)
 
-                            e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31, yPosition + (i3 * 28), 66, 28)
-                            e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66, yPosition + (i3 * 28), 289, 28)
-                            e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66 + 289, yPosition + (i3 * 28), 232, 28)
-                            e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66 + 289 + 232, yPosition + (i3 * 28), 110, 28)
+                            e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31, yPosition + (i3 * 28), 66, 28)
+                            e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66, yPosition + (i3 * 28), 289, 28)
+                            e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66 + 289, yPosition + (i3 * 28), 232, 28)
+                            e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66 + 289 + 232, yPosition + (i3 * 28), 110, 28)
 
-                            e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 43, yPosition + 25 + (i3 * 28), rekord_start + 43 + 40, yPosition + 25 + (i3 * 28))
+                            e.Graphics.DrawLine(cPenCienki, rekord_start + 43, yPosition + 25 + (i3 * 28), rekord_start + 43 + 40, yPosition + 25 + (i3 * 28))
 
                             For i4 As Integer = 0 To 2
-                                e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 43 + (i4 * 20), yPosition + 25 - 3 + (i3 * 28), rekord_start + 43 + (i4 * 20), yPosition + 25 + (i3 * 28))
+                                e.Graphics.DrawLine(cPenCienki, rekord_start + 43 + (i4 * 20), yPosition + 25 - 3 + (i3 * 28), rekord_start + 43 + (i4 * 20), yPosition + 25 + (i3 * 28))
 
                             Next
 
                             e.Graphics.DrawRectangle(cPenSredni, rekord_start + 670, yPosition + 10 + (i3 * 28), 12, 12)
                             e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 670 - 1, yPosition + 10 - 1 + (i3 * 28), 12, 12)
-                            e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 670 - 1, yPosition + 10 - 1 + (i3 * 28), 12, 12)
+                            e.Graphics.DrawRectangle(cPenRamki, rekord_start + 670 - 1, yPosition + 10 - 1 + (i3 * 28), 12, 12)
 
                         Next
 
@@ -1886,8 +1886,8 @@ Partial Module mainModule
                         End If
 
                         ' Back-side footer at the left margin for the attachment.
-                        e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 5, 1077, 95, 22)
-                        e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 5 + 95, 1077, 50, 22)
+                        e.Graphics.DrawRectangle(cPenRamki, rekord_start + 5, 1077, 95, 22)
+                        e.Graphics.DrawRectangle(cPenRamki, rekord_start + 5 + 95, 1077, 50, 22)
 
 
                         tresc = "VAT-UE/A"
@@ -2013,17 +2013,17 @@ Partial Module mainModule
                 yPosition = yPosition + 13
 
 
-                e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition, 728, 1)
+                e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition, 728, 1)
                 yPosition = yPosition + 5
                 ' Front of a VAT-UE/B attachment, the same layout as VAT-UE/A with the B title
                 ' and note.
                 If strona = 1 Then
 
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition, 318, 30)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition, 318, 30)
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(192, 192, 192)), rekord_start + 318, yPosition, 178, 30)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 318, yPosition, 178, 30)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 318, yPosition, 178, 30)
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(192, 192, 192)), rekord_start + 318 + 178, yPosition, 70, 30)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 318 + 178, yPosition, 70, 30)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 318 + 178, yPosition, 70, 30)
 
                     tresc = "1. Identyfikator podatkowy NIP podatnika"
                     e.Graphics.DrawString(tresc, F_7B, Brushes.Black, rekord_start + 4, yPosition, New StringFormat)
@@ -2034,9 +2034,9 @@ Partial Module mainModule
 
                     tresc = "PL"
                     e.Graphics.DrawString(tresc, F_11B, Brushes.Black, rekord_start + 38, yPosition + 11, New StringFormat)
-                    e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 67, yPosition + 27, rekord_start + 267, yPosition + 27)
+                    e.Graphics.DrawLine(cPenCienki, rekord_start + 67, yPosition + 27, rekord_start + 267, yPosition + 27)
                     For i6 As Integer = 0 To 10
-                        e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 67 + (i6 * 20), yPosition + 27 - 3, rekord_start + 67 + (i6 * 20), yPosition + 27)
+                        e.Graphics.DrawLine(cPenCienki, rekord_start + 67 + (i6 * 20), yPosition + 27 - 3, rekord_start + 67 + (i6 * 20), yPosition + 27)
 
                     Next
 
@@ -2070,15 +2070,15 @@ Partial Module mainModule
                     e.Graphics.DrawString(tresc, F_11B, Brushes.Black, rekord_start + 275, yPosition + 26, New StringFormat)
 
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 213, yPosition + 67, 98, 30)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 213, yPosition + 67, 98, 30)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 213, yPosition + 67, 98, 30)
                     tresc = "LUB"
                     e.Graphics.DrawString(tresc, F_10B, Brushes.Black, rekord_start + 322, yPosition + 82, New StringFormat)
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 366, yPosition + 67, 77, 30)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 366, yPosition + 67, 77, 30)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 366, yPosition + 67, 77, 30)
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 443, yPosition + 67, 116, 30)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 443, yPosition + 67, 116, 30)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 443, yPosition + 67, 116, 30)
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 586, yPosition + 67, 98, 30)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 586, yPosition + 67, 98, 30)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 586, yPosition + 67, 98, 30)
                     tresc = "4. Miesiąc"
                     e.Graphics.DrawString(tresc, F_7B, Brushes.Black, rekord_start + 216, yPosition + 67, New StringFormat)
                     tresc = "5. Kwartał"
@@ -2088,21 +2088,21 @@ Partial Module mainModule
                     tresc = "7. Numer załącznika"
                     e.Graphics.DrawString(tresc, F_7B, Brushes.Black, rekord_start + 587, yPosition + 67, New StringFormat)
 
-                    e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 240, yPosition + 94, rekord_start + 240 + 40, yPosition + 94)
+                    e.Graphics.DrawLine(cPenCienki, rekord_start + 240, yPosition + 94, rekord_start + 240 + 40, yPosition + 94)
                     For i6 As Integer = 0 To 2
-                        e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 240 + (i6 * 20), yPosition + 94 - 3, rekord_start + 240 + (i6 * 20), yPosition + 94)
+                        e.Graphics.DrawLine(cPenCienki, rekord_start + 240 + (i6 * 20), yPosition + 94 - 3, rekord_start + 240 + (i6 * 20), yPosition + 94)
 
                     Next
 
-                    e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 394, yPosition + 94, rekord_start + 394 + 20, yPosition + 94)
+                    e.Graphics.DrawLine(cPenCienki, rekord_start + 394, yPosition + 94, rekord_start + 394 + 20, yPosition + 94)
                     For i6 As Integer = 0 To 1
-                        e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 394 + (i6 * 20), yPosition + 94 - 3, rekord_start + 394 + (i6 * 20), yPosition + 94)
+                        e.Graphics.DrawLine(cPenCienki, rekord_start + 394 + (i6 * 20), yPosition + 94 - 3, rekord_start + 394 + (i6 * 20), yPosition + 94)
 
                     Next
 
-                    e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 460, yPosition + 94, rekord_start + 460 + 80, yPosition + 94)
+                    e.Graphics.DrawLine(cPenCienki, rekord_start + 460, yPosition + 94, rekord_start + 460 + 80, yPosition + 94)
                     For i6 As Integer = 0 To 4
-                        e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 460 + (i6 * 20), yPosition + 94 - 3, rekord_start + 460 + (i6 * 20), yPosition + 94)
+                        e.Graphics.DrawLine(cPenCienki, rekord_start + 460 + (i6 * 20), yPosition + 94 - 3, rekord_start + 460 + (i6 * 20), yPosition + 94)
 
                     Next
 
@@ -2133,9 +2133,9 @@ Partial Module mainModule
                         tresc = Mid((rok), i7, 1)
                         e.Graphics.DrawString(tresc, F_12, Brushes.Black, rekord_start + 463 + ((i7 - 1) * 20), yPosition + 77, New StringFormat)
                     Next
-                    e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 615, yPosition + 94, rekord_start + 615 + 40, yPosition + 94)
+                    e.Graphics.DrawLine(cPenCienki, rekord_start + 615, yPosition + 94, rekord_start + 615 + 40, yPosition + 94)
                     For i6 As Integer = 0 To 2
-                        e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 615 + (i6 * 20), yPosition + 94 - 3, rekord_start + 615 + (i6 * 20), yPosition + 94)
+                        e.Graphics.DrawLine(cPenCienki, rekord_start + 615 + (i6 * 20), yPosition + 94 - 3, rekord_start + 615 + (i6 * 20), yPosition + 94)
 
                     Next
 
@@ -2151,7 +2151,7 @@ Partial Module mainModule
 
                     yPosition = yPosition + 100
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(217, 217, 217)), rekord_start, yPosition, 728, 35)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition, 728, 35)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition, 728, 35)
                     tresc = "Formularz może być składany jedynie jako załącznik do formularza VAT-UE."
                     e.Graphics.DrawString(tresc, F_7, Brushes.Black, rekord_start + 5, yPosition + 6, New StringFormat)
                     tresc = "Wypełnia się tylko w przypadku, gdy liczba kontrahentów (dostawców) przekracza liczbę wierszy przeznaczonych do ich wpisywania w części D formularza VAT-UE."
@@ -2159,11 +2159,11 @@ Partial Module mainModule
                     yPosition = yPosition + 35
 
 
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition + 1, 728, 3)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition + 1, 728, 3)
 
 
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(217, 217, 217)), rekord_start, yPosition + 5, 728, 122)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition + 5, 728, 122)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition + 5, 728, 122)
 
                     tresc = "A. DANE IDENTYFIKACYJNE PODATNIKA"
                     e.Graphics.DrawString(tresc, F_12B, Brushes.Black, rekord_start + 10, yPosition + 6, New StringFormat)
@@ -2173,9 +2173,9 @@ Partial Module mainModule
                     e.Graphics.DrawString(tresc, F_8, Brushes.Black, rekord_start + 360, yPosition + 23, New StringFormat)
 
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 31, yPosition + 37, 697, 30)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31, yPosition + 37, 697, 30)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31, yPosition + 37, 697, 30)
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 31, yPosition + 37 + 30, 697, 60)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31, yPosition + 37 + 30, 697, 60)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31, yPosition + 37 + 30, 697, 60)
 
                     tresc = "8. Rodzaj podatnika"
                     e.Graphics.DrawString(tresc, F_7B, Brushes.Black, rekord_start + 32, yPosition + 37, New StringFormat)
@@ -2184,11 +2184,11 @@ Partial Module mainModule
 
                     e.Graphics.DrawRectangle(cPenSredni, rekord_start + 190, yPosition + 51, 12, 12)
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 190 - 1, yPosition + 51 - 1, 12, 12)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 190 - 1, yPosition + 51 - 1, 12, 12)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 190 - 1, yPosition + 51 - 1, 12, 12)
 
                     e.Graphics.DrawRectangle(cPenSredni, rekord_start + 540, yPosition + 51, 12, 12)
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 540 - 1, yPosition + 51 - 1, 12, 12)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 540 - 1, yPosition + 51 - 1, 12, 12)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 540 - 1, yPosition + 51 - 1, 12, 12)
 
                     tresc = "1. podatnik niebędący osobą fizyczną"
                     e.Graphics.DrawString(tresc, F_7, Brushes.Black, rekord_start + 205, yPosition + 54, New StringFormat)
@@ -2216,24 +2216,24 @@ Partial Module mainModule
                     yPosition = yPosition + 127
 
 
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition + 1, 728, 3)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition + 1, 728, 3)
 
                     ' 23 rows again: 715 from y 338, so the grid ends at 1053.
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(217, 217, 217)), rekord_start, yPosition + 5, 728, 710)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition + 5, 728, 710)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition + 5, 728, 710)
 
                     tresc = "B. INFORMACJA O WEWNĄTRZWSPÓLNOTOWYCH NABYCIACH TOWARÓW"
                     e.Graphics.DrawString(tresc, F_12B, Brushes.Black, rekord_start + 10, yPosition + 6, New StringFormat)
 
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31, yPosition + 28, 66, 35)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66, yPosition + 28, 289, 35)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66 + 289, yPosition + 28, 232, 35)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66 + 289 + 232, yPosition + 28, 110, 35)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31, yPosition + 28, 66, 35)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66, yPosition + 28, 289, 35)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66 + 289, yPosition + 28, 232, 35)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66 + 289 + 232, yPosition + 28, 110, 35)
 
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31, yPosition + 28 + 35, 66, 8)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66, yPosition + 28 + 35, 289, 8)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66 + 289, yPosition + 28 + 35, 232, 8)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66 + 289 + 232, yPosition + 28 + 35, 110, 8)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31, yPosition + 28 + 35, 66, 8)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66, yPosition + 28 + 35, 289, 8)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66 + 289, yPosition + 28 + 35, 232, 8)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66 + 289 + 232, yPosition + 28 + 35, 110, 8)
 
                     tresc = "Kod"
                     e.Graphics.DrawString(tresc, F_8B, Brushes.Black, rekord_start + 50, yPosition + 31, New StringFormat)
@@ -2268,20 +2268,20 @@ Partial Module mainModule
                         e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 31 + 66 + 289, yPosition + 71 + (i3 * 28), 232, 28)
                         e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 31 + 66 + 289 + 232, yPosition + 71 + (i3 * 28), 110, 28)
 
-                        e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31, yPosition + 71 + (i3 * 28), 66, 28)
-                        e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66, yPosition + 71 + (i3 * 28), 289, 28)
-                        e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66 + 289, yPosition + 71 + (i3 * 28), 232, 28)
-                        e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66 + 289 + 232, yPosition + 71 + (i3 * 28), 110, 28)
-                        e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 43, yPosition + 96 + (i3 * 28), rekord_start + 43 + 40, yPosition + 96 + (i3 * 28))
+                        e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31, yPosition + 71 + (i3 * 28), 66, 28)
+                        e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66, yPosition + 71 + (i3 * 28), 289, 28)
+                        e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66 + 289, yPosition + 71 + (i3 * 28), 232, 28)
+                        e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66 + 289 + 232, yPosition + 71 + (i3 * 28), 110, 28)
+                        e.Graphics.DrawLine(cPenCienki, rekord_start + 43, yPosition + 96 + (i3 * 28), rekord_start + 43 + 40, yPosition + 96 + (i3 * 28))
 
                         For i4 As Integer = 0 To 2
-                            e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 43 + (i4 * 20), yPosition + 96 - 3 + (i3 * 28), rekord_start + 43 + (i4 * 20), yPosition + 96 + (i3 * 28))
+                            e.Graphics.DrawLine(cPenCienki, rekord_start + 43 + (i4 * 20), yPosition + 96 - 3 + (i3 * 28), rekord_start + 43 + (i4 * 20), yPosition + 96 + (i3 * 28))
 
                         Next
 
                         e.Graphics.DrawRectangle(cPenSredni, rekord_start + 670, yPosition + 81 + (i3 * 28), 12, 12)
                         e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 670 - 1, yPosition + 81 - 1 + (i3 * 28), 12, 12)
-                        e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 670 - 1, yPosition + 81 - 1 + (i3 * 28), 12, 12)
+                        e.Graphics.DrawRectangle(cPenRamki, rekord_start + 670 - 1, yPosition + 81 - 1 + (i3 * 28), 12, 12)
 
                     Next
 
@@ -2338,8 +2338,8 @@ Partial Module mainModule
                     End If
 
                     ' Front-side footer for the B attachment, on the right.
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 580, 1077, 95, 22)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 580 + 95, 1077, 50, 22)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 580, 1077, 95, 22)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 580 + 95, 1077, 50, 22)
 
                     tresc = "VAT-UE/B"
                     e.Graphics.DrawString(tresc, F_12B, Brushes.Black, rekord_start + 582, 1079, New StringFormat)
@@ -2372,7 +2372,7 @@ Partial Module mainModule
                         e.HasMorePages = False
                         ' 36 continuation rows × 28 = 1008, labels 24 to 59.
                         e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(217, 217, 217)), rekord_start, yPosition, 728, 1008)
-                        e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition, 728, 1008)
+                        e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition, 728, 1008)
 
                         For i3 As Integer = 0 To 35
 
@@ -2382,21 +2382,21 @@ Partial Module mainModule
                             e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 31 + 66 + 289, yPosition + (i3 * 28), 232, 28)
                             e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 31 + 66 + 289 + 232, yPosition + (i3 * 28), 110, 28)
 
-                            e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31, yPosition + (i3 * 28), 66, 28)
-                            e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66, yPosition + (i3 * 28), 289, 28)
-                            e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66 + 289, yPosition + (i3 * 28), 232, 28)
-                            e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66 + 289 + 232, yPosition + (i3 * 28), 110, 28)
+                            e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31, yPosition + (i3 * 28), 66, 28)
+                            e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66, yPosition + (i3 * 28), 289, 28)
+                            e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66 + 289, yPosition + (i3 * 28), 232, 28)
+                            e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66 + 289 + 232, yPosition + (i3 * 28), 110, 28)
 
-                            e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 43, yPosition + 25 + (i3 * 28), rekord_start + 43 + 40, yPosition + 25 + (i3 * 28))
+                            e.Graphics.DrawLine(cPenCienki, rekord_start + 43, yPosition + 25 + (i3 * 28), rekord_start + 43 + 40, yPosition + 25 + (i3 * 28))
 
                             For i4 As Integer = 0 To 2
-                                e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 43 + (i4 * 20), yPosition + 25 - 3 + (i3 * 28), rekord_start + 43 + (i4 * 20), yPosition + 25 + (i3 * 28))
+                                e.Graphics.DrawLine(cPenCienki, rekord_start + 43 + (i4 * 20), yPosition + 25 - 3 + (i3 * 28), rekord_start + 43 + (i4 * 20), yPosition + 25 + (i3 * 28))
 
                             Next
 
                             e.Graphics.DrawRectangle(cPenSredni, rekord_start + 670, yPosition + 10 + (i3 * 28), 12, 12)
                             e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 670 - 1, yPosition + 10 - 1 + (i3 * 28), 12, 12)
-                            e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 670 - 1, yPosition + 10 - 1 + (i3 * 28), 12, 12)
+                            e.Graphics.DrawRectangle(cPenRamki, rekord_start + 670 - 1, yPosition + 10 - 1 + (i3 * 28), 12, 12)
 
                         Next
 
@@ -2454,8 +2454,8 @@ Partial Module mainModule
                         End If
 
                         ' Back-side footer for the B attachment, on the left.
-                        e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 5, 1077, 95, 22)
-                        e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 5 + 95, 1077, 50, 22)
+                        e.Graphics.DrawRectangle(cPenRamki, rekord_start + 5, 1077, 95, 22)
+                        e.Graphics.DrawRectangle(cPenRamki, rekord_start + 5 + 95, 1077, 50, 22)
 
                         tresc = "VAT-UE/B"
                         e.Graphics.DrawString(tresc, F_12B, Brushes.Black, rekord_start + 6, 1079, New StringFormat)
@@ -2556,17 +2556,17 @@ Partial Module mainModule
                 yPosition = yPosition + 13
 
 
-                e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition, 728, 1)
+                e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition, 728, 1)
                 yPosition = yPosition + 5
                 ' Front of a VAT-UE/C attachment. Its table has no triangular column and holds
                 ' 21 rows.
                 If strona = 1 Then
 
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition, 318, 30)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition, 318, 30)
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(192, 192, 192)), rekord_start + 318, yPosition, 178, 30)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 318, yPosition, 178, 30)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 318, yPosition, 178, 30)
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(192, 192, 192)), rekord_start + 318 + 178, yPosition, 70, 30)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 318 + 178, yPosition, 70, 30)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 318 + 178, yPosition, 70, 30)
 
                     tresc = "1. Identyfikator podatkowy NIP podatnika"
                     e.Graphics.DrawString(tresc, F_7B, Brushes.Black, rekord_start + 4, yPosition, New StringFormat)
@@ -2577,9 +2577,9 @@ Partial Module mainModule
 
                     tresc = "PL"
                     e.Graphics.DrawString(tresc, F_11B, Brushes.Black, rekord_start + 38, yPosition + 11, New StringFormat)
-                    e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 67, yPosition + 27, rekord_start + 267, yPosition + 27)
+                    e.Graphics.DrawLine(cPenCienki, rekord_start + 67, yPosition + 27, rekord_start + 267, yPosition + 27)
                     For i6 As Integer = 0 To 10
-                        e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 67 + (i6 * 20), yPosition + 27 - 3, rekord_start + 67 + (i6 * 20), yPosition + 27)
+                        e.Graphics.DrawLine(cPenCienki, rekord_start + 67 + (i6 * 20), yPosition + 27 - 3, rekord_start + 67 + (i6 * 20), yPosition + 27)
 
                     Next
 
@@ -2613,15 +2613,15 @@ Partial Module mainModule
                     e.Graphics.DrawString(tresc, F_11B, Brushes.Black, rekord_start + 280, yPosition + 28, New StringFormat)
 
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 213, yPosition + 67, 98, 30)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 213, yPosition + 67, 98, 30)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 213, yPosition + 67, 98, 30)
                     tresc = "LUB"
                     e.Graphics.DrawString(tresc, F_10B, Brushes.Black, rekord_start + 322, yPosition + 82, New StringFormat)
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 366, yPosition + 67, 77, 30)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 366, yPosition + 67, 77, 30)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 366, yPosition + 67, 77, 30)
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 443, yPosition + 67, 116, 30)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 443, yPosition + 67, 116, 30)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 443, yPosition + 67, 116, 30)
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 586, yPosition + 67, 98, 30)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 586, yPosition + 67, 98, 30)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 586, yPosition + 67, 98, 30)
                     tresc = "4. Miesiąc"
                     e.Graphics.DrawString(tresc, F_7B, Brushes.Black, rekord_start + 216, yPosition + 67, New StringFormat)
                     tresc = "5. Kwartał"
@@ -2631,21 +2631,21 @@ Partial Module mainModule
                     tresc = "7. Numer załącznika"
                     e.Graphics.DrawString(tresc, F_7B, Brushes.Black, rekord_start + 587, yPosition + 67, New StringFormat)
 
-                    e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 240, yPosition + 94, rekord_start + 240 + 40, yPosition + 94)
+                    e.Graphics.DrawLine(cPenCienki, rekord_start + 240, yPosition + 94, rekord_start + 240 + 40, yPosition + 94)
                     For i6 As Integer = 0 To 2
-                        e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 240 + (i6 * 20), yPosition + 94 - 3, rekord_start + 240 + (i6 * 20), yPosition + 94)
+                        e.Graphics.DrawLine(cPenCienki, rekord_start + 240 + (i6 * 20), yPosition + 94 - 3, rekord_start + 240 + (i6 * 20), yPosition + 94)
 
                     Next
 
-                    e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 394, yPosition + 94, rekord_start + 394 + 20, yPosition + 94)
+                    e.Graphics.DrawLine(cPenCienki, rekord_start + 394, yPosition + 94, rekord_start + 394 + 20, yPosition + 94)
                     For i6 As Integer = 0 To 1
-                        e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 394 + (i6 * 20), yPosition + 94 - 3, rekord_start + 394 + (i6 * 20), yPosition + 94)
+                        e.Graphics.DrawLine(cPenCienki, rekord_start + 394 + (i6 * 20), yPosition + 94 - 3, rekord_start + 394 + (i6 * 20), yPosition + 94)
 
                     Next
 
-                    e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 460, yPosition + 94, rekord_start + 460 + 80, yPosition + 94)
+                    e.Graphics.DrawLine(cPenCienki, rekord_start + 460, yPosition + 94, rekord_start + 460 + 80, yPosition + 94)
                     For i6 As Integer = 0 To 4
-                        e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 460 + (i6 * 20), yPosition + 94 - 3, rekord_start + 460 + (i6 * 20), yPosition + 94)
+                        e.Graphics.DrawLine(cPenCienki, rekord_start + 460 + (i6 * 20), yPosition + 94 - 3, rekord_start + 460 + (i6 * 20), yPosition + 94)
 
                     Next
 
@@ -2675,9 +2675,9 @@ Partial Module mainModule
                         tresc = Mid((rok), i7, 1)
                         e.Graphics.DrawString(tresc, F_12, Brushes.Black, rekord_start + 463 + ((i7 - 1) * 20), yPosition + 77, New StringFormat)
                     Next
-                    e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 615, yPosition + 94, rekord_start + 615 + 40, yPosition + 94)
+                    e.Graphics.DrawLine(cPenCienki, rekord_start + 615, yPosition + 94, rekord_start + 615 + 40, yPosition + 94)
                     For i6 As Integer = 0 To 2
-                        e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 615 + (i6 * 20), yPosition + 94 - 3, rekord_start + 615 + (i6 * 20), yPosition + 94)
+                        e.Graphics.DrawLine(cPenCienki, rekord_start + 615 + (i6 * 20), yPosition + 94 - 3, rekord_start + 615 + (i6 * 20), yPosition + 94)
 
                     Next
 
@@ -2693,7 +2693,7 @@ Partial Module mainModule
 
                     yPosition = yPosition + 100
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(217, 217, 217)), rekord_start, yPosition, 728, 35)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition, 728, 35)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition, 728, 35)
                     tresc = "Formularz może być składany jedynie jako załącznik do formularza VAT-UE."
                     e.Graphics.DrawString(tresc, F_7, Brushes.Black, rekord_start + 5, yPosition + 6, New StringFormat)
                     tresc = "Wypełnia się tylko w przypadku, gdy liczba kontrahentów (usługobiorców) przekracza liczbę wierszy przeznaczonych do ich wpisywania w części E formularza VAT-UE."
@@ -2701,11 +2701,11 @@ Partial Module mainModule
                     yPosition = yPosition + 35
 
 
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition + 1, 728, 3)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition + 1, 728, 3)
 
 
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(217, 217, 217)), rekord_start, yPosition + 5, 728, 122)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition + 5, 728, 122)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition + 5, 728, 122)
 
                     tresc = "A. DANE IDENTYFIKACYJNE PODATNIKA"
                     e.Graphics.DrawString(tresc, F_12B, Brushes.Black, rekord_start + 10, yPosition + 6, New StringFormat)
@@ -2715,9 +2715,9 @@ Partial Module mainModule
                     e.Graphics.DrawString(tresc, F_8, Brushes.Black, rekord_start + 360, yPosition + 23, New StringFormat)
 
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 31, yPosition + 37, 697, 30)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31, yPosition + 37, 697, 30)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31, yPosition + 37, 697, 30)
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 31, yPosition + 37 + 30, 697, 60)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31, yPosition + 37 + 30, 697, 60)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31, yPosition + 37 + 30, 697, 60)
 
                     tresc = "8. Rodzaj podatnika"
                     e.Graphics.DrawString(tresc, F_7B, Brushes.Black, rekord_start + 32, yPosition + 37, New StringFormat)
@@ -2726,11 +2726,11 @@ Partial Module mainModule
 
                     e.Graphics.DrawRectangle(cPenSredni, rekord_start + 190, yPosition + 51, 12, 12)
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 190 - 1, yPosition + 51 - 1, 12, 12)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 190 - 1, yPosition + 51 - 1, 12, 12)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 190 - 1, yPosition + 51 - 1, 12, 12)
 
                     e.Graphics.DrawRectangle(cPenSredni, rekord_start + 540, yPosition + 51, 12, 12)
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 540 - 1, yPosition + 51 - 1, 12, 12)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 540 - 1, yPosition + 51 - 1, 12, 12)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 540 - 1, yPosition + 51 - 1, 12, 12)
 
                     tresc = "1. podatnik niebędący osobą fizyczną"
                     e.Graphics.DrawString(tresc, F_7, Brushes.Black, rekord_start + 205, yPosition + 54, New StringFormat)
@@ -2758,25 +2758,25 @@ Partial Module mainModule
                     yPosition = yPosition + 127
 
 
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition + 1, 728, 3)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition + 1, 728, 3)
 
 
                     ' 654 + 5 = 659 = 71 + 21 rows × 28. From y 338 the grid ends at 997.
                     e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(217, 217, 217)), rekord_start, yPosition + 5, 728, 654)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition + 5, 728, 654)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition + 5, 728, 654)
 
                     tresc = "B. INFORMACJA O WEWNĄTRZWSPÓLNOTOWYM ŚWIADCZENIU USŁUG"
                     e.Graphics.DrawString(tresc, F_12B, Brushes.Black, rekord_start + 10, yPosition + 6, New StringFormat)
 
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31, yPosition + 28, 66, 35)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31, yPosition + 28, 66, 35)
                     ' There is no column d, so column b widens by 110 to 399 and the three
                     ' columns still total 697 (66 + 399 + 232).
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66, yPosition + 28, 399, 35)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66 + 289 + 110, yPosition + 28, 232, 35)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66, yPosition + 28, 399, 35)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66 + 289 + 110, yPosition + 28, 232, 35)
 
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31, yPosition + 28 + 35, 66, 8)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66, yPosition + 28 + 35, 399, 8)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66 + 289 + 110, yPosition + 28 + 35, 232, 8)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31, yPosition + 28 + 35, 66, 8)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66, yPosition + 28 + 35, 399, 8)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66 + 289 + 110, yPosition + 28 + 35, 232, 8)
 
 
                     tresc = "Kod"
@@ -2808,13 +2808,13 @@ Partial Module mainModule
                         e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 31 + 66, yPosition + 71 + (i3 * 28), 399, 28)
                         e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 31 + 66 + 289 + 110, yPosition + 71 + (i3 * 28), 232, 28)
 
-                        e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31, yPosition + 71 + (i3 * 28), 66, 28)
-                        e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66, yPosition + 71 + (i3 * 28), 399, 28)
-                        e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66 + 289 + 110, yPosition + 71 + (i3 * 28), 232, 28)
-                        e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 43, yPosition + 96 + (i3 * 28), rekord_start + 43 + 40, yPosition + 96 + (i3 * 28))
+                        e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31, yPosition + 71 + (i3 * 28), 66, 28)
+                        e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66, yPosition + 71 + (i3 * 28), 399, 28)
+                        e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66 + 289 + 110, yPosition + 71 + (i3 * 28), 232, 28)
+                        e.Graphics.DrawLine(cPenCienki, rekord_start + 43, yPosition + 96 + (i3 * 28), rekord_start + 43 + 40, yPosition + 96 + (i3 * 28))
 
                         For i4 As Integer = 0 To 2
-                            e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 43 + (i4 * 20), yPosition + 96 - 3 + (i3 * 28), rekord_start + 43 + (i4 * 20), yPosition + 96 + (i3 * 28))
+                            e.Graphics.DrawLine(cPenCienki, rekord_start + 43 + (i4 * 20), yPosition + 96 - 3 + (i3 * 28), rekord_start + 43 + (i4 * 20), yPosition + 96 + (i3 * 28))
 
                         Next
 
@@ -2879,8 +2879,8 @@ Partial Module mainModule
                     End If
 
                     '//////////////////////////////////////////
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 580, 1077, 95, 22)
-                    e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 580 + 95, 1077, 50, 22)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 580, 1077, 95, 22)
+                    e.Graphics.DrawRectangle(cPenRamki, rekord_start + 580 + 95, 1077, 50, 22)
 
 
                     tresc = "VAT-UE/C"
@@ -2915,7 +2915,7 @@ Partial Module mainModule
                         ' 33 rows × 28 = 924 from y 46. The labels 22 to 54 continue the 21
                         ' rows on the front.
                         e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(217, 217, 217)), rekord_start, yPosition, 728, 924)
-                        e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start, yPosition, 728, 924)
+                        e.Graphics.DrawRectangle(cPenRamki, rekord_start, yPosition, 728, 924)
 
                         For i3 As Integer = 0 To 32
 
@@ -2926,14 +2926,14 @@ Partial Module mainModule
                             e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 31 + 66, yPosition + (i3 * 28), 399, 28)
                             e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), rekord_start + 31 + 66 + 289 + 110, yPosition + (i3 * 28), 232, 28)
 
-                            e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31, yPosition + (i3 * 28), 66, 28)
-                            e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66, yPosition + (i3 * 28), 399, 28)
-                            e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 31 + 66 + 289 + 110, yPosition + (i3 * 28), 232, 28)
+                            e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31, yPosition + (i3 * 28), 66, 28)
+                            e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66, yPosition + (i3 * 28), 399, 28)
+                            e.Graphics.DrawRectangle(cPenRamki, rekord_start + 31 + 66 + 289 + 110, yPosition + (i3 * 28), 232, 28)
 
-                            e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 43, yPosition + 25 + (i3 * 28), rekord_start + 43 + 40, yPosition + 25 + (i3 * 28))
+                            e.Graphics.DrawLine(cPenCienki, rekord_start + 43, yPosition + 25 + (i3 * 28), rekord_start + 43 + 40, yPosition + 25 + (i3 * 28))
 
                             For i4 As Integer = 0 To 2
-                                e.Graphics.DrawLine(addrPODMIOT_IDG, rekord_start + 43 + (i4 * 20), yPosition + 25 - 3 + (i3 * 28), rekord_start + 43 + (i4 * 20), yPosition + 25 + (i3 * 28))
+                                e.Graphics.DrawLine(cPenCienki, rekord_start + 43 + (i4 * 20), yPosition + 25 - 3 + (i3 * 28), rekord_start + 43 + (i4 * 20), yPosition + 25 + (i3 * 28))
 
                             Next
 
@@ -2991,8 +2991,8 @@ Partial Module mainModule
                             dtr_start_nr.Close()
                         End If
 
-                        e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 5, 1077, 95, 22)
-                        e.Graphics.DrawRectangle(addrPODMIOT_IDG1, rekord_start + 5 + 95, 1077, 50, 22)
+                        e.Graphics.DrawRectangle(cPenRamki, rekord_start + 5, 1077, 95, 22)
+                        e.Graphics.DrawRectangle(cPenRamki, rekord_start + 5 + 95, 1077, 50, 22)
 
 
                         tresc = "VAT-UE/C"

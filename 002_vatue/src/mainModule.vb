@@ -22,19 +22,17 @@ Partial Module mainModule
     <STAThread()> _
     Public Sub Main(ByVal cmdArgs() As String)
         Dim zz As Short
-        Dim tempValue As String = ""
         Dim vall As String = ""
 
         ' Element one is the executable path, so the second element is the first real argument.
         ' That argument is a file name without extension; ".dbf" is appended below.
         For Each argument As String In System.Environment.GetCommandLineArgs
             zz = zz + 1
-            tempValue = argument
-            If zz = 2 Then sciezka_do_pliku = tempValue
+            If zz = 2 Then sciezka_do_pliku = argument
             ' Lowercased so that any casing of "vatue" selects druk_vat.
-            If zz = 3 Then co_drukowac = LCase(tempValue)   'vatue
-            If zz = 4 Then druk_tylko_quadalio = tempValue
-            vall = vall & " " & tempValue
+            If zz = 3 Then co_drukowac = LCase(argument)   'vatue
+            If zz = 4 Then druk_tylko_quadalio = argument
+            vall = vall & " " & argument
         Next
 
         If IsNumeric(ilosc_kopii) = False Then ilosc_kopii = "1"
@@ -139,14 +137,14 @@ Partial Module mainModule
     End Sub
 
     ''' <summary>
-    ''' Returns True when ccc occurs inside ccc2. An empty ccc always gives True. A ccc longer than
-    ''' ccc2 gives False.
+    ''' Returns True when fragment occurs inside tekst. An empty fragment always gives True. A fragment
+    ''' longer than tekst gives False.
     ''' </summary>
-    Function nalezy(ByVal ccc, ByVal ccc2)
+    Function nalezy(ByVal fragment, ByVal tekst)
         Dim d As Integer
 
-        For d = 1 To Len(ccc2) - Len(ccc) + 1
-            If ccc = Mid(ccc2, d, Len(ccc)) Then Return True
+        For d = 1 To Len(tekst) - Len(fragment) + 1
+            If fragment = Mid(tekst, d, Len(fragment)) Then Return True
         Next
 
         Return False
@@ -156,80 +154,80 @@ Partial Module mainModule
     ''' Removes every Chr(160) and keeps the other characters in order. With a Short counter, input
     ''' longer than 32767 characters overflows.
     ''' </summary>
-    Function format_liczby(ByVal ccc) As Object
-        Dim Blsc_random As String = ""
+    Function format_liczby(ByVal tekst) As Object
+        Dim wyn As String = ""
         Dim a As Short
-        Dim temp_value As String = ""
+        Dim zn As String = ""
 
-        For a = 1 To Len(ccc)
-            temp_value = Mid$(ccc, a, 1)
+        For a = 1 To Len(tekst)
+            zn = Mid$(tekst, a, 1)
 
-            Select Case temp_value
+            Select Case zn
                 Case Chr(160)
-                    temp_value = ""
+                    zn = ""
             End Select
 
-            Blsc_random = Blsc_random & temp_value
+            wyn = wyn & zn
         Next
 
-        Return Blsc_random
+        Return wyn
     End Function
 
     ''' <summary>
     ''' Characters outside this list pass through unchanged. For example, "Łódź" becomes Chr(157)
     ''' &amp; Chr(162) &amp; "d" &amp; Chr(171).
     ''' </summary>
-    Function Konwert_PL(ByVal ccc)
-        Dim Blsc_random As String = ""
+    Function Konwert_PL(ByVal tekst)
+        Dim wyn As String = ""
         Dim a As Integer
-        Dim temp_value As String = ""
+        Dim zn As String = ""
 
-        For a = 1 To Len(ccc)
-            temp_value = Mid$(ccc, a, 1)
+        For a = 1 To Len(tekst)
+            zn = Mid$(tekst, a, 1)
 
-            Select Case temp_value
+            Select Case zn
                 Case "Ą"
-                    temp_value = Chr(164)
+                    zn = Chr(164)
                 Case "ą"
-                    temp_value = Chr(165)
+                    zn = Chr(165)
                 Case "Ć"
-                    temp_value = Chr(143)
+                    zn = Chr(143)
                 Case "ć"
-                    temp_value = Chr(134)
+                    zn = Chr(134)
                 Case "Ę"
-                    temp_value = Chr(168)
+                    zn = Chr(168)
                 Case "ę"
-                    temp_value = Chr(169)
+                    zn = Chr(169)
                 Case "Ł"
-                    temp_value = Chr(157)
+                    zn = Chr(157)
                 Case "ł"
-                    temp_value = Chr(136)
+                    zn = Chr(136)
                 Case "Ń"
-                    temp_value = Chr(227)
+                    zn = Chr(227)
                 Case "ń"
-                    temp_value = Chr(228)
+                    zn = Chr(228)
                 Case "Ó"
-                    temp_value = Chr(224)
+                    zn = Chr(224)
                 Case "ó"
-                    temp_value = Chr(162)
+                    zn = Chr(162)
                 Case "Ś"
-                    temp_value = Chr(151)
+                    zn = Chr(151)
                 Case "ś"
-                    temp_value = Chr(152)
+                    zn = Chr(152)
                 Case "Ż"
-                    temp_value = Chr(189)
+                    zn = Chr(189)
                 Case "ż"
-                    temp_value = Chr(190)
+                    zn = Chr(190)
                 Case "Ź"
-                    temp_value = Chr(141)
+                    zn = Chr(141)
                 Case "ź"
-                    temp_value = Chr(171)
+                    zn = Chr(171)
             End Select
 
-            Blsc_random = Blsc_random & temp_value
+            wyn = wyn & zn
         Next
 
-        Return Blsc_random
+        Return wyn
     End Function
 
 #Region "Zmienne globalne"
